@@ -1,0 +1,553 @@
+Imports System.Data.SqlClient
+Imports System.ComponentModel
+Imports System.Linq
+Imports System.IO
+Imports System.Runtime.InteropServices
+Imports Microsoft.Office.Interop
+
+Public Class FindDuplicates
+    Private Delegate Sub UpdateProgressDelegate(Message As String)
+
+    Private initial_load As Boolean
+    Private output_list As New List(Of List(Of reporting_rec))
+    Dim records_processed As Integer
+    Dim records_in_error As Integer
+
+    Private thread_list As New List(Of mythreads)
+    Public cancel_threads As Boolean
+
+    Dim dup_checker As DupChecker
+    Public Sub New(ByVal dc As DupChecker)
+
+        dup_checker = dc
+        ' This call is required by the designer.
+        initial_load = True
+        InitializeComponent()
+        LBfileselected.Text = ""
+        ' "E" selects Excel; any other value selects flat file.
+        If dup_checker.vl_connection.output_to = "E" Then
+            GBflatfileoptions.Visible = False
+            RBflatfile.Checked = False
+            RBexcel.Checked = True
+        Else
+            RBexcel.Checked = False
+            RBflatfile.Checked = True
+            GBflatfileoptions.Visible = True
+        End If
+        Select Case dup_checker.vl_connection.output_delimiter
+            Case Chr(9)
+                RBtab.Checked = True
+            Case ","c
+                RBcomma.Checked = True
+            Case " "c
+                RBspace.Checked = True
+            Case ";"c
+                RBsemicolon.Checked = True
+            Case Else
+                RBtab.Checked = True
+                TBother.Text = dup_checker.vl_connection.output_delimiter
+        End Select
+        TBother.Text = dup_checker.vl_connection.output_delimiter
+
+        ' An unset qualifier defaults to a double quote.
+        If dup_checker.vl_connection.output_text_qualifier = Nothing Then
+            dup_checker.vl_connection.output_text_qualifier = """"c
+        End If
+        If Not String.IsNullOrEmpty(dup_checker.vl_connection.output_file_name) Then
+            LBfileselected.Text = dup_checker.vl_connection.output_file_name
+            GBthree.Visible = True
+            GBfive.Visible = True
+        End If
+        TBthreads.Text = dup_checker.vl_connection.number_of_threads.ToString
+        LBtimings.Text = ""
+        initial_load = False
+        ' DoWork is wired only here. Adding a Handles clause as well would run the work twice.
+        AddHandler BackgroundWorker1.DoWork, AddressOf BackgroundWorker1_DoWork
+    End Sub
+
+
+    Private Sub RBtab_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBtab.CheckedChanged
+        dup_checker.vl_connection.output_delimiter = Chr(9)
+    End Sub
+
+    Private Sub RBcomma_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBcomma.CheckedChanged
+        dup_checker.vl_connection.output_delimiter = ","c
+    End Sub
+
+    Private Sub RBother_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBother.CheckedChanged
+        dup_checker.vl_connection.output_delimiter = TBother.Text.Trim
+    End Sub
+
+    Private Sub RBsemicolon_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBsemicolon.CheckedChanged
+        dup_checker.vl_connection.output_delimiter = ";"c
+    End Sub
+
+    Private Sub RBspace_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBspace.CheckedChanged
+        dup_checker.vl_connection.output_delimiter = " "c
+    End Sub
+
+    ''' <summary>
+    ''' Typing here checks RBother, whose handler also stores the trimmed text. Text of only spaces
+    ''' therefore gives an empty delimiter; a space delimiter comes from RBspace.
+    ''' </summary>
+    Private Sub TBother_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TBother.TextChanged
+        If Not initial_load Then
+            If Me.TBother.Text IsNot Nothing Then
+                dup_checker.vl_connection.output_delimiter = Me.TBother.Text.Trim
+                RBother.Checked = True
+            End If
+        End If
+    End Sub
+
+    Private Sub TBtextqualifier_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TBtextqualifier.TextChanged
+        If Not initial_load Then
+            If Not String.IsNullOrEmpty(Me.TBtextqualifier.Text) Then
+                ' Only the first character is used. Clearing the box leaves the previous qualifier
+                ' in place.
+                dup_checker.vl_connection.output_text_qualifier = Me.TBtextqualifier.Text.Substring(0, 1)
+            End If
+        End If
+    End Sub
+
+    Private Sub BTselectexcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
+        If dup_checker.vl_connection.output_to = "E" Then
+            SaveFileDialog1.DefaultExt = "xls"
+        Else
+            SaveFileDialog1.DefaultExt = "txt"
+        End If
+        ' FileOk fires only on OK. Cancelling keeps the previous file name.
+        SaveFileDialog1.ShowDialog()
+    End Sub
+
+    Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
+        LBfileselected.Text = SaveFileDialog1.FileName
+        LBfileselected.BackColor = Color.AliceBlue
+        dup_checker.vl_connection.output_file_name = LBfileselected.Text
+        GBthree.Visible = True
+        GBfive.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' CancelAsync only sets CancellationPending, and work goes on until DoWork checks it. Start
+    ''' stays disabled until RunWorkerCompleted.
+    ''' </summary>
+    Private Sub BTcancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBcancel.Click
+        BackgroundWorker1.CancelAsync()
+        GNBcancel.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Mask "00" allows 0 to 99. Empty or non-numeric text falls back to 2 threads.
+    ''' </summary>
+    Private Sub TBthreads_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TBthreads.TextChanged
+        Dim textbox As MaskedTextBox
+        textbox = CType(sender, MaskedTextBox)
+        If IsNumeric(textbox.Text) Then
+            dup_checker.vl_connection.number_of_threads = CInt(textbox.Text)
+        Else
+            dup_checker.vl_connection.number_of_threads = 2
+        End If
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
+        dup_checker.save_settings()
+    End Sub
+
+
+    Private Sub reset_status_button()
+        ' Red tells the user the error log has entries to read through STATUS.
+        If DupChecker.error_log.Count > 0 Then
+            GNBstatus.BackColor = Color.Red
+        Else
+            GNBstatus.BackColor = Color.White
+        End If
+
+    End Sub
+
+    Private Sub UpdateProgress(ByVal Message As String)
+        ' Worker threads cannot touch controls. Invoke runs this on the UI thread and blocks the
+        ' caller until it finishes.
+        If Me.InvokeRequired Then
+            Me.Invoke(New UpdateProgressDelegate(AddressOf UpdateProgress), Message)
+        Else
+            Me.ToolStripStatusLabel1.Text = Message
+        End If
+    End Sub
+
+
+    Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+        ' For these two messages ProgressPercentage carries the bar's new maximum, a count rather
+        ' than a percentage. Every ReportProgress call must pass a non-null UserState, or ToString
+        ' throws here.
+        If e.UserState.ToString = "File loaded, performing substitutions." Or e.UserState.ToString = "Generating Display." Then
+            Me.ToolStripProgressBar1.Maximum = e.ProgressPercentage
+            Me.ToolStripProgressBar1.Value = 0
+        Else
+            ' Setting Value above Maximum throws ArgumentOutOfRangeException, so progress past the
+            ' maximum is clamped.
+            If e.ProgressPercentage <= Me.ToolStripProgressBar1.Maximum Then
+                Me.ToolStripProgressBar1.Value = e.ProgressPercentage
+            Else
+                Me.ToolStripProgressBar1.Value = Me.ToolStripProgressBar1.Maximum
+            End If
+        End If
+        If e.UserState.ToString.IndexOf("Remaining") < 0 Then
+            Me.LBtimings.Text = ""
+            Me.ToolStripStatusLabel1.Text = e.UserState.ToString
+        Else
+            ' Mid is 1-based and IndexOf is 0-based. For "Row 50 Remaining 2m" IndexOf gives 7, so
+            ' the status label gets "Row 50 " and the timings label gets "Remaining 2m".
+            Me.ToolStripStatusLabel1.Text = Mid(e.UserState.ToString, 1, e.UserState.ToString.IndexOf("Remaining"))
+            Me.LBtimings.Text = Mid(e.UserState.ToString, e.UserState.ToString.IndexOf("Remaining") + 1)
+        End If
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        ' This runs after success, cancellation or error alike, so Start is always re-enabled.
+        GNBcancel.Visible = False
+        Me.GNBfindduplicates.Enabled = True
+    End Sub
+
+
+    Private Delegate Sub process_second_pass_delegate(ByRef trigram_rec2 As DataTable, ByRef max_trigrams As Integer, _
+                                             ByVal trigArray As String()(), ByVal srcArray As String(,), _
+                                             ByVal threadNumber As Integer, ByVal numberOFThreads As Integer)
+
+    Public Sub process_second_pass(ByRef trigram_rec2 As DataTable, ByRef max_trigrams As Integer, _
+                                   ByVal trigArray As String()(), ByVal srcArray As String(,), _
+                                   ByVal threadNumber As Integer, ByVal numberOFThreads As Integer)
+        ' Rows are split by stride. With 3 threads, thread 2 takes rows 2, 5 and 8. threadNumber
+        ' must lie from 1 to numberOFThreads for every row to be covered, and row 0 is never
+        ' processed.
+        Dim rowtr As Integer = threadNumber
+        Dim tr_array As String()
+        Dim uppercount As Integer = srcArray.GetUpperBound(0)
+        For ii As Integer = 1 To uppercount
+            If cancel_threads Then Exit For
+            If ii = rowtr Then
+                tr_array = trigArray(ii)
+                Dim tr_as_ray As Integer()
+                Dim trigrow As DataRow
+                For i As Integer = 0 To tr_array.GetUpperBound(0)
+                    ' Find and Add must run under one lock. Otherwise two threads holding the same
+                    ' trigram could both miss it in Find and add the key twice. Rows.Find also
+                    ' needs column 0 to be the table's primary key.
+                    SyncLock trigram_rec2.Rows.SyncRoot
+                        trigrow = trigram_rec2.Rows.Find(tr_array(i))
+                        If trigrow Is Nothing Then
+                            Dim new_tr_row As DataRow = trigram_rec2.NewRow
+                            new_tr_row(0) = tr_array(i)
+                            new_tr_row(1) = New Integer() {ii}
+                            trigram_rec2.Rows.Add(new_tr_row)
+                        Else
+                            ' Column 1 holds the Integer() of row indices that contain this
+                            ' trigram; "ABC" in rows 3 and 7 gives {3, 7}. Threads append at the
+                            ' same time, so the order is not guaranteed ascending.
+                            tr_as_ray = trigrow.Item(1)
+                            ReDim Preserve tr_as_ray(tr_as_ray.GetUpperBound(0) + 1)
+                            tr_as_ray(tr_as_ray.GetUpperBound(0)) = ii
+                            trigrow.Item(1) = tr_as_ray
+                        End If
+                    End SyncLock
+                Next
+                rowtr = rowtr + numberOFThreads
+                records_processed += 1
+            End If
+
+        Next
+
+    End Sub
+
+    Private Delegate Sub process_first_pass_delegate(ByRef srcArray As String(,), ByRef trigArray As String()(), _
+                                             ByVal threadNumber As Integer, ByVal numberOFThreads As Integer, _
+                              ByVal vl_columns_copy As List(Of columns), ByVal m3 As Metaphone3)
+
+    Public Sub process_first_pass(ByRef srcArray As String(,), ByRef trigArray As String()(), _
+                                  ByVal threadNumber As Integer, ByVal numberOFThreads As Integer, _
+                                  ByVal vl_columns_copy As List(Of columns), ByVal m3 As Metaphone3)
+        Dim l_fuzzysearch As New fuzzysearch
+        Dim search_value As String
+        Dim rowindex As Integer = 0
+        Dim tr_list As List(Of String)
+        Dim rowtr As Integer = threadNumber
+
+        For rowindex = 1 To srcArray.GetUpperBound(0)
+            If cancel_threads Then Exit For
+            If rowindex = rowtr Then
+                search_value = ""
+                l_fuzzysearch.fix_row_arr(srcArray, rowindex, vl_columns_copy, dup_checker.vl_connection.trigram, m3)
+                If dup_checker.vl_connection.trigram Then
+                    ' Only columns not marked match_only feed the trigrams. They are joined
+                    ' without a separator and apostrophes are removed, so "O'Neil" and "ONeil"
+                    ' give the same trigrams.
+                    For Each v In (From t In vl_columns_copy Where t.match_only = False)
+                        search_value = search_value & srcArray(rowindex, v.col_number)
+                    Next
+                    tr_list = fuzzysearch.trigram(Replace(search_value, "'", ""), 3)
+                    ' When trigram matching is off, trigArray entries stay Nothing.
+                    trigArray(rowindex) = tr_list.ToArray
+                End If
+
+                records_processed += 1
+                rowtr = rowtr + numberOFThreads
+
+            End If
+
+        Next
+
+    End Sub
+
+
+    Private Function get_new_array_one(ByVal size As Integer) As Integer()
+        Return New Integer(size) {}
+    End Function
+
+    Private Function get_new_array_two(ByVal size1 As Integer, ByVal size2 As Integer) As Integer(,)
+        Return New Integer(size1, size2) {}
+    End Function
+
+    Private Delegate Sub process_chunk_handler(ByVal srcArr As String(,), ByVal vl_columns_copy As List(Of columns) _
+                                      , ByVal thread_number As Integer, ByVal total_threads As Integer, ByVal trigArray As String()(), ByVal trigram_rec As DataTable, ByVal max_trigrams As Long _
+                                      , ByVal trigMethod As Boolean)
+    Public Sub process_chunk(ByVal srcArr As String(,), ByVal vl_columns As List(Of columns) _
+                                     , ByVal thread_number As Integer, ByVal total_threads As Integer, ByVal trigArray As String()(), ByVal trigram_rec As DataTable, ByVal max_trigrams As Long _
+                                     , ByVal trigMethod As Boolean)
+        Dim i As Integer
+        Dim j As Integer
+        Dim rowindex As Integer
+
+        Dim rowtr As Integer = thread_number
+        ' Each thread deep-copies the column list because the loop below writes search_value on
+        ' every column. A shared list would let threads overwrite one another's values.
+        Dim vl_columns_copy As New List(Of columns)
+        vl_columns_copy = my_generic(Of columns).deepcopy(dup_checker.vl_columns)
+        i = 0
+        Dim l_fuzzysearch As New fuzzysearch
+        Dim lresults As New List(Of trigram_class)
+
+        Dim lresult() As String = Nothing
+
+        Dim result_array() As Integer = New Integer(srcArr.GetUpperBound(0)) {}
+        Dim index_array(,) As Integer = New Integer(srcArr.GetUpperBound(0), 1) {}
+        Dim result_array1() As Integer = New Integer(srcArr.GetUpperBound(0)) {}
+        Dim index_array1(,) As Integer = New Integer(srcArr.GetUpperBound(0), 1) {}
+        Dim search_value As String = ""
+        Array.Clear(index_array1, 0, index_array.Length)
+        Array.Clear(result_array1, 0, result_array.Length)
+
+        For rowindex = 1 To srcArr.GetUpperBound(0)
+            If rowindex = rowtr Then
+                search_value = ""
+                For Each v In (From t In vl_columns_copy Where t.filter_only = False)
+                    v.search_value = srcArr(rowindex, v.col_number).Trim
+                    search_value += v.search_value
+                Next
+                If trigArray(rowindex) IsNot Nothing Then
+                    If trigMethod Then
+                        lresult = trigArray(rowindex).ToArray
+                    End If
+                    Dim results As New List(Of reporting_rec)
+                    j = rowindex
+
+                    ' result_array is per-thread scratch with one slot per row index. It is
+                    ' cleared before each row so nothing from the previous row carries over.
+                    Array.Clear(result_array, 0, result_array.GetUpperBound(0) + 1)
+                    results = l_fuzzysearch.returnldresult_trigram_new(srcArr, dup_checker.vl_connection.trackball_field, vl_columns_copy, rowindex, trigArray, lresult _
+                                                                       , trigram_rec, result_array, cancel_threads, j)
+                    ' A group of one is only the record itself, so only groups of two or more are
+                    ' kept.
+                    If results IsNot Nothing AndAlso results.Count > 1 Then output_list.Add(results)
+                    records_processed += 1
+                    If records_processed > srcArr.GetUpperBound(0) Then
+                        records_processed = records_processed
+                    End If
+                    rowtr = rowtr + total_threads
+                    If cancel_threads = True Then
+                        Exit For
+                    End If
+
+                    results = Nothing
+                End If
+            End If
+        Next
+    End Sub
+
+    Private Sub FindDuplicates_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Closing is blocked while the worker runs; the user must cancel first.
+        If BackgroundWorker1.IsBusy = True Then
+            MsgBox("Please CANCEL main operation before closing this window")
+            e.Cancel = True
+        End If
+    End Sub
+
+    Public Function add_to_resval(ByVal inresval As String, ByVal thisresval As String) As String
+        Dim local_resval As String
+        local_resval = inresval
+        If dup_checker.vl_connection.output_to = "F" Then
+            ' A value containing the delimiter is wrapped in the qualifier. With "," as delimiter
+            ' and a double quote as qualifier, Smith, J is written as "Smith, J".
+            If (Not DBNull.Value.Equals(thisresval) AndAlso (thisresval IsNot Nothing)) AndAlso thisresval.IndexOf(dup_checker.vl_connection.output_delimiter) >= 0 Then
+                thisresval = dup_checker.vl_connection.output_text_qualifier & thisresval & dup_checker.vl_connection.output_text_qualifier
+            End If
+            ' An empty accumulator takes the value with no leading delimiter, so an empty first
+            ' field does not become its own column.
+            If String.IsNullOrEmpty(local_resval) Then
+                local_resval = thisresval
+            Else
+                local_resval = local_resval & dup_checker.vl_connection.output_delimiter & thisresval
+            End If
+        Else
+            If String.IsNullOrEmpty(local_resval) Then
+                local_resval = thisresval
+            Else
+                ' Excel lines are joined with this marker, and write_a_line_to_output splits on it
+                ' to fill cells. Both places must use the same string.
+                local_resval = local_resval + "<BRIRERA!>" + thisresval
+            End If
+        End If
+
+        Return local_resval
+    End Function
+
+    Private Sub GNBfindduplicates_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBfindduplicates.Click
+
+        DupChecker.error_log.Clear()
+        reset_status_button()
+        ' An existing file is confirmed and then deleted. A failed delete is ignored and the run
+        ' still starts.
+        If File.Exists(dup_checker.vl_connection.output_file_name) = True Then
+            If MessageBox.Show("This file already exists. Overwrite?", "Overwrite", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                Exit Sub
+            End If
+            Try
+                File.Delete(dup_checker.vl_connection.output_file_name)
+            Catch ex As Exception
+
+            End Try
+        End If
+        Me.GNBcancel.Visible = True
+        Me.GNBfindduplicates.Enabled = False
+        ' Settings are saved before each run, so the options used persist even if the run is
+        ' cancelled.
+        dup_checker.save_settings()
+        BackgroundWorker1.RunWorkerAsync()
+    End Sub
+
+    Private Sub GNBhelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBhelp.Click
+        dup_checker.showhelp(Me.dup_checker.HelpProvider1, "Find Duplicates.htm")
+    End Sub
+
+    ''' <summary>
+    ''' On a switch both radio handlers fire, and only the newly checked one sets output_to. Either
+    ''' one clears the chosen file and hides steps 4 and timings, so a file must be picked again for
+    ''' the new format.
+    ''' </summary>
+    Private Sub RBexcel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBexcel.CheckedChanged
+        If Not Me.initial_load Then
+            If Me.RBexcel.Checked = True Then
+                GBflatfileoptions.Visible = False
+                dup_checker.vl_connection.output_to = "E"c
+            Else
+                GBflatfileoptions.Visible = True
+            End If
+            LBfileselected.Text = ""
+            dup_checker.vl_connection.output_file_name = ""
+            Me.GBthree.Visible = False
+            Me.GBfive.Visible = False
+        End If
+    End Sub
+
+    Private Sub RBflatfile_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBflatfile.CheckedChanged
+        If Not initial_load Then
+            If RBflatfile.Checked = True Then
+                GBflatfileoptions.Visible = True
+                dup_checker.vl_connection.output_to = "F"c
+            Else
+                GBflatfileoptions.Visible = False
+            End If
+            LBfileselected.Text = ""
+            dup_checker.vl_connection.output_file_name = ""
+            Me.GBthree.Visible = False
+            Me.GBfive.Visible = False
+        End If
+    End Sub
+    'gets the options for the run
+    Public Sub get_options(ByRef ffwriter As System.IO.StreamWriter, _
+                           ByRef excel As Microsoft.Office.Interop.Excel.ApplicationClass, ByRef rowindex As Integer)
+        Dim col_string As String = ""
+        Dim outline As String
+
+        ' Method 2 means trigram matching is on.
+        If dup_checker.vl_connection.trigram Then col_string = "Method 2" Else col_string = "Method 1"
+        write_a_line_to_output(col_string, ffwriter, excel, rowindex)
+        For Each v In dup_checker.vl_columns
+            With v
+                outline = ""
+                outline = .col_name.Trim
+                ' A negative count means NOT matching; -3 is written as "NOT Matching: 3".
+                If .number_of_matching_caracters >= 0 Then outline = add_to_resval(outline, "Match: " + .number_of_matching_caracters.ToString)
+                If .number_of_matching_caracters < 0 Then outline = add_to_resval(outline, "NOT Matching: " + Math.Abs(.number_of_matching_caracters).ToString)
+                If Not String.IsNullOrEmpty(.filter_value) Then outline = add_to_resval(outline, "Match Value: " + .filter_value)
+                outline = add_to_resval(outline, "Remove honorifics: " & .remove_honorific_prefixes.ToString)
+                outline = add_to_resval(outline, "Remove Articles: " & .remove_articles.ToString)
+                outline = add_to_resval(outline, "Remove Custom: " & .remove_custom.ToString)
+                outline = add_to_resval(outline, "Use Phonetic: " & .use_phonetic.ToString)
+                outline = add_to_resval(outline, "Remove Blanks: " & .remove_blanks.ToString)
+                outline = add_to_resval(outline, "Remove Punctuation: " & .remove_punctuation.ToString)
+                outline = add_to_resval(outline, "Remove Consecutive Blanks: " & .remove_consecutive_blanks.ToString)
+                outline = add_to_resval(outline, "Remove Digits: " & .remove_digits.ToString)
+                outline = add_to_resval(outline, "Remove Letters: " & .remove_letters.ToString)
+                outline = add_to_resval(outline, "Remove Synonyms: " & .remove_synonyms.ToString)
+                ' Case sensitivity is reported as the inverse of ignore_case.
+                outline = add_to_resval(outline, "Case Sensitive: " & (Not .ignore_case).ToString)
+                write_a_line_to_output(outline, ffwriter, excel, rowindex)
+            End With
+        Next
+    End Sub
+
+    Private Sub write_a_line_to_output(ByVal outline As String, ByRef ffwriter As System.IO.StreamWriter, _
+                                       ByRef excel As Microsoft.Office.Interop.Excel.ApplicationClass, Optional ByRef rowindex As Integer = 0)
+        Dim columnindex As Integer
+
+        ' A writer means flat-file output; otherwise lines go to Excel through Interop.
+        If ffwriter IsNot Nothing Then
+            ffwriter.WriteLine(outline)
+        Else
+            If Not String.IsNullOrEmpty(outline.Trim) Then
+                columnindex = 0
+                For Each txt In Split(outline, "<BRIRERA!>")
+                    columnindex += 1
+                    ' Excel columns are 1-based, so the first field lands in column 1.
+                    excel.Cells(rowindex, columnindex) = txt
+                    If (color_columns.Any(Function(p) p = columnindex)) Then
+                        CType(excel.Cells(rowindex, columnindex), Microsoft.Office.Interop.Excel.Range).Interior.ColorIndex = 4
+                    End If
+
+                Next
+            End If
+            ' rowindex advances, ByRef, only on the Excel path. Blank lines still advance it and
+            ' leave an empty row.
+            rowindex += 1
+        End If
+
+    End Sub
+
+    Private Sub GNBstatus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBstatus.Click
+        Dim this_message As String = ""
+        Dim apppath As String = Path.GetDirectoryName(Application.ExecutablePath)
+        this_message = "Current Path: " + util.get_my_path("\data\") + vbCrLf
+        this_message = this_message + "App Path: " + apppath + vbCrLf
+        For Each estring As String In DupChecker.error_log
+            this_message = this_message + vbCrLf + estring
+        Next
+        If DupChecker.error_log.Count < 1 Then
+            this_message = this_message + "No errors detected."
+        End If
+        MsgBox(this_message)
+    End Sub
+
+    ''' <summary>
+    ''' Holds 1-based Excel column numbers that write_a_line_to_output shades with ColorIndex 4.
+    ''' </summary>
+    Dim color_columns As New List(Of Integer)
+End Class
