@@ -6,8 +6,6 @@ Imports System.Xml.Serialization
 Partial Public Class DupChecker
     Inherits System.Windows.Forms.Form
 
-    Public Const CNSTregistryhive As String = "SOFTWARE\vendor.example\dupchecker2\outlook\"
-
     Private WithEvents GNBtestexcel As System.Windows.Forms.Button
     Private WithEvents GBcancel As System.Windows.Forms.Button
 
@@ -123,7 +121,7 @@ Partial Public Class DupChecker
 
         ' dt_odbc is bound to the grid after this call returns, so whatever it holds then is what
         ' the preview shows.
-        data_table_to_seltevan.ar(vl_connection, Me.ToolStripProgressBar1, dt_odbc, CNSTattemtsAllowed, 2, True)
+        data_table_to_seltevan.get_data_backgroundp(vl_connection, Me.ToolStripProgressBar1, dt_odbc, CNSTattemtsAllowed, 2, True)
 
         ToolStripProgressBar1.Value = 0
 
@@ -240,7 +238,6 @@ Partial Public Class DupChecker
 
     End Sub
 
-    Private Delegate Function delegate_show_columns_selector() As SelectColumns
     Private Function show_columns_selector() As SelectColumns
         Return New SelectColumns(Me)
     End Function
@@ -282,7 +279,6 @@ Partial Public Class DupChecker
         Exit Sub
     End Sub
 
-    Private Delegate Function delegate_show_tables_selector(ByVal tabletype As String) As SelectTable
     Private Function show_tables_selector(ByVal tabletype As String) As SelectTable
         'get a dataset with all tables in it
         Return New SelectTable(Me, tabletype)

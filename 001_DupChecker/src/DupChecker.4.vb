@@ -94,7 +94,7 @@ Partial Public Class DupChecker
 
                 For counter = 0 To src.Rows.Count - 1
                     '' for each row, check filters
-                    For Each filter In lst_deleted_filtered_columns
+                    For Each filter As columns In lst_deleted_filtered_columns
                         ' A row is dropped when any column with a filter value fails the Like
                         ' pattern. Both sides are upper-cased, so the match ignores case. Exit For
                         ' adds each row to the removal list only once.

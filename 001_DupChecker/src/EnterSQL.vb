@@ -74,7 +74,7 @@ Public Class EnterSQL
             Case "E"c
                 test_label.Text = "EXCEL"
         End Select
-        data_table_to_seltevan.ar(vl_dupchecker.vl_connection, ToolStripProgressBar1, dtbl, 20, 2, True)
+        data_table_to_seltevan.get_data_backgroundp(vl_dupchecker.vl_connection, ToolStripProgressBar1, dtbl, 20, 2, True)
         ToolStripProgressBar1.Value = 0
         dGrid.DataSource = dtbl
         dGrid.ReadOnly = True

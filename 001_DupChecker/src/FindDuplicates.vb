@@ -202,6 +202,303 @@ Public Class FindDuplicates
         End If
     End Sub
 
+    ''' <summary>
+    ''' The interactive twin of ZenvaTo's Module1.DoWork: loads and filters the main window's rows,
+    ''' runs the three threaded passes, then writes the duplicate groups to the chosen text file or
+    ''' Excel workbook. Cancel stops the passes and writes nothing.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Dim worker As BackgroundWorker = CType(sender, BackgroundWorker)
+        Dim vl_connection As exisf040 = dup_checker.vl_connection
+        Dim displayoptions As Boolean = CBoptions.Checked
+        Dim rowindex As Integer = 1
+        Dim sw As StreamWriter = Nothing
+        Dim ex As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
+        Dim wb As Microsoft.Office.Interop.Excel.Workbook = Nothing
+        Try
+            Dim starttime As Date = Date.Now
+            Dim loopsreporting As Integer
+            cancel_threads = False
+            output_list.Clear()
+            thread_list.Clear()
+
+            ' The trigram index: each trigram (a case-sensitive key) with the rows that hold it.
+            Dim trigram_rec As New DataTable
+            trigram_rec.CaseSensitive = True
+            trigram_rec.Columns.Add("tgram", GetType(String))
+            trigram_rec.Columns.Add("tArray", GetType(Integer()))
+            trigram_rec.Columns.Add("tmax", GetType(Integer))
+            trigram_rec.PrimaryKey = New DataColumn() {trigram_rec.Columns(0)}
+
+            ' filter_only columns without a filter_value take no part in the run.
+            Dim vl_columns_output As List(Of columns) = my_generic(Of columns).deepcopy( _
+                (From t In dup_checker.vl_columns Where Not (t.filter_only And String.IsNullOrEmpty(t.filter_value))).ToList)
+
+            worker.ReportProgress(0, "Loading data.")
+            Dim srcArray As String(,) = data_table_to_seltevan.get_data_array(vl_connection, 0, 2, False)
+            If srcArray Is Nothing OrElse srcArray(0, 0) = "ERROR" OrElse srcArray(0, 0) = "EMPTY" Then
+                Throw New ArgumentException(srcArray(0, 1))
+            End If
+
+            ' A row is dropped when a column with a filter_value has a non-empty cell that fails
+            ' the Like pattern, both sides trimmed and upper-cased.
+            Dim adjustedrows As New List(Of Integer)
+            For thisrow As Integer = 1 To srcArray.GetUpperBound(0)
+                For Each tvl_col In vl_columns_output
+                    If Not String.IsNullOrEmpty(tvl_col.filter_value) AndAlso Not String.IsNullOrEmpty(srcArray(thisrow, tvl_col.col_number)) _
+                       AndAlso Not (srcArray(thisrow, tvl_col.col_number).Trim.ToUpper Like tvl_col.filter_value.Trim.ToUpper) Then
+                        adjustedrows.Add(thisrow)
+                        Exit For
+                    End If
+                Next
+            Next
+            If adjustedrows.Count > 0 Then
+                Dim adjustedArray(srcArray.GetUpperBound(0) - adjustedrows.Count, srcArray.GetUpperBound(1)) As String
+                Dim newarraycount As Integer = -1
+                For thisrow As Integer = 0 To srcArray.GetUpperBound(0)
+                    If adjustedrows.IndexOf(thisrow) < 0 Then
+                        newarraycount += 1
+                        For thisrowcol As Integer = 0 To srcArray.GetUpperBound(1)
+                            adjustedArray(newarraycount, thisrowcol) = srcArray(thisrow, thisrowcol)
+                        Next
+                    End If
+                Next
+                srcArray = adjustedArray
+            End If
+
+            Dim trigArray(srcArray.GetUpperBound(0))() As String
+            ' Output values come from this copy, taken before the passes clean srcArray.
+            Dim newSrcArray(srcArray.GetUpperBound(0), srcArray.GetUpperBound(1)) As String
+            Array.Copy(srcArray, newSrcArray, srcArray.Length)
+            Dim maxr As Integer = srcArray.GetUpperBound(0)
+            Dim maxtrigrams As Integer
+
+            ' The word lists and their expressions, shared by the workers.
+            util.shared_honorific = CType(New honorific_prefix, honorific_prefix).honorific_prefix_arr
+            util.shared_custom = CType(New custom, custom).custom_arr
+            util.shared_articles = CType(New articles, articles).articles_arr
+            Dim synon As New synonyms()
+            util.nickname = synon.nickname
+            util.fullname = synon.fullname
+            util.createregex_synonyms()
+            util.regex_shared_articles = util.createregex(util.shared_articles)
+            util.regex_shared_custom = util.createregex(util.shared_custom)
+            util.regex_shared_honorific = util.createregex(util.shared_honorific)
+
+            ' First pass: clean the rows and cut their trigrams, rows dealt round-robin.
+            worker.ReportProgress(maxr, "File loaded, performing substitutions.")
+            records_processed = 0
+            For i As Integer = 1 To vl_connection.number_of_threads
+                Dim m3ob As New Metaphone3
+                m3ob.SetEncodeVowels(False)
+                m3ob.SetEncodeExact(True)
+                Dim deleg As New process_first_pass_delegate(AddressOf process_first_pass)
+                add_thread(deleg, deleg.BeginInvoke(srcArray, trigArray, i, vl_connection.number_of_threads, vl_columns_output, m3ob, Nothing, Nothing))
+            Next
+            wait_for_threads(worker, "Substitutions: ", maxr)
+
+            ' The first column with a number of matching characters sets the row order; the three
+            ' arrays are reordered alike so a record number points at the same row in each.
+            For Each t1 In vl_columns_output
+                If t1.number_of_matching_caracters > 0 Then
+                    Dim arrCompare As New rectangularComparer(srcArray, t1.col_number)
+                    Dim sortOrder(srcArray.GetUpperBound(0) - 1) As Integer
+                    For j As Integer = 1 To srcArray.GetUpperBound(0)
+                        sortOrder(j - 1) = j
+                    Next
+                    Array.Sort(sortOrder, arrCompare)
+                    Dim newTrigArray(srcArray.GetUpperBound(0))() As String
+                    Dim sortedSrcArray(srcArray.GetUpperBound(0), srcArray.GetUpperBound(1)) As String
+                    Dim newSrcArray2(srcArray.GetUpperBound(0), srcArray.GetUpperBound(1)) As String
+                    For j As Integer = 0 To srcArray.GetUpperBound(0)
+                        Dim thread_num As Integer = 0
+                        If j > 0 Then
+                            thread_num = sortOrder(j - 1)
+                            newTrigArray(j) = trigArray(thread_num)
+                        End If
+                        For ssc2 As Integer = 0 To srcArray.GetUpperBound(1)
+                            sortedSrcArray(j, ssc2) = srcArray(thread_num, ssc2)
+                            newSrcArray2(j, ssc2) = newSrcArray(thread_num, ssc2)
+                        Next
+                    Next
+                    srcArray = sortedSrcArray
+                    trigArray = newTrigArray
+                    newSrcArray = newSrcArray2
+                    Exit For
+                End If
+            Next
+
+            ' Second pass: index every trigram to the rows that hold it.
+            records_processed = 0
+            For i As Integer = 1 To vl_connection.number_of_threads
+                Dim deleg As New process_second_pass_delegate(AddressOf process_second_pass)
+                add_thread(deleg, deleg.BeginInvoke(trigram_rec, maxtrigrams, trigArray, srcArray, i, vl_connection.number_of_threads, Nothing, Nothing))
+            Next
+            wait_for_threads(worker, "Indexing: ", maxr)
+            For Each td1 As DataRow In trigram_rec.Rows
+                Array.Sort(Of Integer)(td1.Item(1))
+            Next
+
+            ' Third pass: match every row against the index.
+            records_processed = 0
+            starttime = Date.Now
+            For i As Integer = 1 To vl_connection.number_of_threads
+                Dim deleg As New process_chunk_handler(AddressOf process_chunk)
+                add_thread(deleg, deleg.BeginInvoke(srcArray, vl_columns_output, i, vl_connection.number_of_threads, trigArray, trigram_rec, maxtrigrams, vl_connection.trigram, Nothing, Nothing))
+            Next
+            wait_for_threads(worker, "Matching: ", maxr, starttime)
+            trigram_rec = Nothing
+            trigArray = Nothing
+            util.ReleaseMemory()
+            If cancel_threads Then
+                e.Cancel = True
+                worker.ReportProgress(0, "Cancelled.")
+                Exit Sub
+            End If
+
+            Dim seconds As Integer = CInt(DateDiff(DateInterval.Second, starttime, DateTime.Now))
+            Dim tstring As String = ""
+            Dim cnt As Integer = 0
+            Dim cnt1 As Integer = 0
+            Dim total_rows_found As Integer = 0
+            Dim Output As Integer = 1
+            color_columns.Clear()
+
+            If vl_connection.output_to = "F" Then
+                sw = New StreamWriter(vl_connection.output_file_name, False)
+            Else
+                ex = New Microsoft.Office.Interop.Excel.ApplicationClass
+                wb = ex.Workbooks.Add("")
+                CType(wb.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet).Cells.NumberFormat = "@"
+            End If
+            If displayoptions Then
+                get_options(sw, ex, rowindex)
+                write_a_line_to_output("Approximation used:" & vl_connection.trackball_field.ToString, sw, ex, rowindex)
+                write_a_line_to_output("Completed in:" & (seconds \ 60).ToString & " min " & (seconds Mod 60).ToString & " sec", sw, ex, rowindex)
+                write_a_line_to_output("", sw, ex, rowindex)
+            End If
+
+            ' The header: Group#, Approximation, then the displayed columns or every column.
+            tstring = add_to_resval("Group#", "Approximation")
+            If dup_checker.vl_displayed_columns.Count > 0 Then
+                For Each t11 In dup_checker.vl_displayed_columns
+                    tstring = add_to_resval(tstring, t11.col_name)
+                    If vl_columns_output.Any(Function(x) x.col_number = t11.col_number) Then color_columns.Add(Output + 2)
+                    Output = Output + 1
+                Next
+            Else
+                For thisrevcol As Integer = 0 To newSrcArray.GetUpperBound(1)
+                    tstring = add_to_resval(tstring, newSrcArray(0, thisrevcol))
+                    If vl_columns_output.Any(Function(p) p.col_number = thisrevcol) Then color_columns.Add(Output + 2)
+                    Output = Output + 1
+                Next
+            End If
+            write_a_line_to_output(tstring, sw, ex, rowindex)
+
+            If output_list.Count > 0 Then
+                worker.ReportProgress(output_list.Count, "Generating Display.")
+                For Each tp In output_list
+                    loopsreporting = loopsreporting + tp.Count
+                Next
+                ' A group is skipped when a larger group holds every one of its records.
+                For Each t1 In output_list
+                    Dim thisresultcount As Integer = 0
+                    Dim resultnumber As Integer = 0
+                    For Each tu In output_list
+                        If tu.Count > t1.Count And resultnumber <> cnt1 Then
+                            Dim afound As Boolean = True
+                            For Each t4 In t1
+                                If Not tu.Any(Function(p) p.record = t4.record) Then
+                                    afound = False
+                                    Exit For
+                                End If
+                            Next
+                            If afound Then GoTo skiprecord
+                        End If
+                        resultnumber = resultnumber + 1
+                    Next
+                    cnt = cnt + 1
+                    For Each t3 As reporting_rec In t1
+                        If thisresultcount = 0 Then write_a_line_to_output("", sw, ex, rowindex)
+                        tstring = add_to_resval("", cnt.ToString)
+                        tstring = add_to_resval(tstring, t3.approximation.ToString)
+                        If dup_checker.vl_displayed_columns.Count > 0 Then
+                            For Each tcol In dup_checker.vl_displayed_columns
+                                tstring = add_to_resval(tstring, newSrcArray(t3.record, tcol.col_number))
+                            Next
+                        Else
+                            For thisrevcol As Integer = 0 To newSrcArray.GetUpperBound(1)
+                                If Not String.IsNullOrEmpty(newSrcArray(t3.record, thisrevcol)) Then
+                                    tstring = add_to_resval(tstring, newSrcArray(t3.record, thisrevcol))
+                                Else
+                                    tstring = add_to_resval(tstring, " ")
+                                End If
+                            Next
+                        End If
+                        thisresultcount = thisresultcount + 1
+                        write_a_line_to_output(tstring, sw, ex, rowindex)
+                        total_rows_found = total_rows_found + 1
+                        ' A trial stops after number_of_unregistered_results rows, with the notice.
+                        If DupChecker.PGregistrationid < 1 AndAlso total_rows_found >= DupChecker.number_of_unregistered_results Then
+                            write_a_line_to_output("This is an unregistered product, only first " & _
+                                                   DupChecker.number_of_unregistered_results.ToString & _
+                                                   "of " & loopsreporting.ToString & " results will be shown. Go to http://www.product-site.example to purchase", sw, ex, rowindex)
+                            GoTo unregistered
+                        End If
+                    Next
+                    write_a_line_to_output("", sw, ex, rowindex)
+skiprecord:
+                    cnt1 = cnt1 + 1
+                Next
+            End If
+unregistered:
+            If vl_connection.output_to <> "F" Then wb.SaveAs(vl_connection.output_file_name)
+            seconds = CInt(DateDiff(DateInterval.Second, starttime, DateTime.Now))
+            worker.ReportProgress(0, "Completed: " & cnt.ToString & " groups. Total elapsed time: " & (seconds \ 60).ToString & " min " & (seconds Mod 60).ToString & " sec")
+        Catch exc As Exception
+            DupChecker.error_log.Add(exc.Message)
+            worker.ReportProgress(0, "Error: " & exc.Message)
+        Finally
+            If sw IsNot Nothing Then sw.Close()
+            If ex IsNot Nothing Then ex.Quit()
+        End Try
+    End Sub
+
+    Private Sub add_thread(ByVal deleg As Object, ByVal thearesult As IAsyncResult)
+        Dim hmt As New mythreads
+        hmt.myIasyncresult = thearesult
+        hmt.caller = deleg
+        hmt.closedByMe = False
+        thread_list.Add(hmt)
+    End Sub
+
+    ''' <summary>
+    ''' Waits for every call in thread_list, reporting progress at the reporting interval (with the
+    ''' time remaining when a start time is given) and turning Cancel into cancel_threads.
+    ''' </summary>
+    Private Sub wait_for_threads(ByVal worker As BackgroundWorker, ByVal pass As String, ByVal maxr As Integer, Optional ByVal starttime As Date = Nothing)
+        Dim countrows As Integer = 0
+        Do
+            System.Threading.Thread.Sleep(30)
+            If worker.CancellationPending Then cancel_threads = True
+            If records_processed - countrows > dup_checker.vl_connection.reporting_interval Then
+                countrows = records_processed
+                Dim message As String = pass & records_processed.ToString & " of " & maxr.ToString
+                If starttime <> Nothing Then
+                    Dim seconds As Integer = CInt(DateDiff(DateInterval.Second, starttime, DateTime.Now))
+                    Dim histseconds As Integer = CInt(((maxr - records_processed) / records_processed) * seconds)
+                    message = message & " Remaining: " & (histseconds \ 60).ToString & " min " & (histseconds Mod 60).ToString & " sec"
+                End If
+                worker.ReportProgress(records_processed, message)
+            End If
+        Loop Until thread_list.All(Function(t) t.myIasyncresult.IsCompleted)
+        For Each tt1 In thread_list
+            tt1.myIasyncresult.AsyncWaitHandle.Close()
+            tt1.closedByMe = True
+        Next
+        thread_list.Clear()
+    End Sub
+
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' This runs after success, cancellation or error alike, so Start is always re-enabled.
         GNBcancel.Visible = False

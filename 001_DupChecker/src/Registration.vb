@@ -133,7 +133,7 @@ Public Class Registration
             Dim myreg As New registry()
             ' A probe value is written and read back before the server is contacted. A failed
             ' registry write stops the upload before any data is sent.
-            Dim err As String = myreg.write_registry_valye("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan5", "pass", False) 'write a pass key value
+            Dim err As String = myreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan5", "pass", False) 'write a pass key value
             If Not String.IsNullOrEmpty(err) Then
                 MsgBox(String.Format("Error in registration writing: {0}", err), MsgBoxStyle.Critical, "Error in registration")
                 ToolStripStatusLabel1.Text = "Registration Failure."
@@ -141,7 +141,7 @@ Public Class Registration
                 Exit Sub
             Else 'check to see if the write was succesful
                 ' "0" is the fallback for a missing value, so it can never equal "pass".
-                Dim kkey As String = myreg.read_registry_value("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan5", "0", False)
+                Dim kkey As String = myreg.read_registry_value(DupChecker.CNSTregistryhive, "_seltevan5", "0", False)
                 If kkey <> "pass" Then 'read the pass key - if not set, go to failure!
                     MsgBox(String.Format("Error in registration verification: {0}", err), MsgBoxStyle.Critical, "Error in registration")
                     ToolStripStatusLabel1.Text = "Registration Failure."
@@ -195,9 +195,9 @@ Public Class Registration
                 ' Registry values 1, 2 and 3 hold the id, key and expiry. Deactivation rewrites
                 ' the same three values, and the shared DupChecker fields below hold the same
                 ' data.
-                myreg.write_registry_valye("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan1", reg.registration_id.ToString, True)
-                myreg.write_registry_valye("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan2", reg.seltevan_key, True)
-                myreg.write_registry_valye("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan3", reg.date_expires.ToString, True)
+                myreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan1", reg.registration_id.ToString, True)
+                myreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan2", reg.seltevan_key, True)
+                myreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan3", reg.date_expires.ToString, True)
                 'notify the dupchecker form and set the registrationid
                 DupChecker.PGexiskey = reg.seltevan_key
                 DupChecker.PGregistrationid = reg.registration_id
@@ -246,9 +246,9 @@ Public Class Registration
                     If InStr(reg.seltevan_message, "Error") < 1 AndAlso reg.registration_id = 0 Then  'if not empty
                         ToolStripStatusLabel1.BackColor = Color.AliceBlue
                         Dim myreg As New registry()
-                        myreg.write_registry_valye("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan1", reg.registration_id.ToString, True)
-                        myreg.write_registry_valye("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan2", "", True)
-                        myreg.write_registry_valye("SOFTWARE\dravitra.com\dupchecker2\outlook\", "_seltevan3", reg.date_expires.ToString, True)
+                        myreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan1", reg.registration_id.ToString, True)
+                        myreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan2", "", True)
+                        myreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan3", reg.date_expires.ToString, True)
                         'notify the dupchecker form and set the registrationid
                         DupChecker.PGexiskey = ""
                         DupChecker.PGregistrationid = reg.registration_id

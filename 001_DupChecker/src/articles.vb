@@ -29,7 +29,7 @@ Public Class articles
             Catch
             End Try
         Else
-            error_log.Add("can not find \data\articles.txt")
+            DupChecker.error_log.Add("can not find \data\articles.txt")
         End If
 
     End Sub

@@ -29,7 +29,7 @@ Public Class custom
 
             End Try
         Else
-            error_log.Add("can not find \data\custom.txt")
+            DupChecker.error_log.Add("can not find \data\custom.txt")
         End If
 
     End Sub

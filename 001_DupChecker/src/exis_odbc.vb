@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Public Class exis_odbc
+Public Class seltevan_odbc
     Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As Integer) As Short
     Private Declare Function SQLDataSources Lib "ODBC32.DLL" Alias "SQLDataSources" (ByVal henv As Integer, ByVal fDirection As Int16, ByVal szDSN As String, ByVal cbDSNMax As Short, ByRef pcbDSN As Short, ByVal szDescription As String, ByVal cbDescriptionMax As Short, ByRef pcbDescription As Short) As Short
     Private Const SQL_SUCCESS As Integer = 0

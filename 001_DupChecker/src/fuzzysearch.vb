@@ -39,7 +39,7 @@ Public Class fuzzysearch
     ''' Cleans each non-filter-only column of one row in place with fix_value. A DBNull cell is not
     ''' Nothing, and its ToString is empty, so it becomes "".
     ''' </summary>
-    Public Sub fix_row(ByRef dr As DataRow, ByVal vl_columns As List(Of columns), ByVal trigram As Boolean, ByVal m3 As DupChecker.Metaphone3)
+    Public Sub fix_row(ByRef dr As DataRow, ByVal vl_columns As List(Of columns), ByVal trigram As Boolean, ByVal m3 As Metaphone3)
         Dim temp_srcString As String
         ''Process src file one row at a time
         For Each vc As columns In vl_columns.Where(Function(t) Not t.filter_only)
@@ -65,7 +65,7 @@ Public Class fuzzysearch
     ''' <summary>
     ''' Same cleaning as fix_row, applied to row rowNumber of a 2-D array.
     ''' </summary>
-    Public Sub fix_row_arr(ByRef srcArr As String(,), ByVal rowNumber As Integer, ByVal vl_columns As List(Of columns), ByVal trigram As Boolean, ByVal m3 As DupChecker.Metaphone3)
+    Public Sub fix_row_arr(ByRef srcArr As String(,), ByVal rowNumber As Integer, ByVal vl_columns As List(Of columns), ByVal trigram As Boolean, ByVal m3 As Metaphone3)
         Dim temp_srcString As String
         ''Process src file one row at a time
         For Each vc As columns In vl_columns.Where(Function(t) Not t.filter_only)
@@ -91,7 +91,7 @@ Public Class fuzzysearch
     ''' removed only after the word lists, which need spaces between words. Upper-casing comes after
     ''' phonetic encoding, so it also covers the kept prefix. Null or empty input gives "".
     ''' </summary>
-    Public Function fix_value(ByVal instr As String, ByVal vc As DupChecker.columns, ByVal trigram As Boolean, ByVal m3 As DupChecker.Metaphone3) As String
+    Public Function fix_value(ByVal instr As String, ByVal vc As columns, ByVal trigram As Boolean, ByVal m3 As Metaphone3) As String
         If String.IsNullOrEmpty(instr) Then
             Return ""
         End If

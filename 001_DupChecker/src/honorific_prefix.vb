@@ -25,7 +25,7 @@ Public Class honorific_prefix
             Catch
             End Try
         Else
-            error_log.Add("can not find \data\honorific.txt")
+            DupChecker.error_log.Add("can not find \data\honorific.txt")
         End If
 
     End Sub

@@ -32,7 +32,7 @@ Public Class synonyms
             Catch
             End Try
         Else
-            error_log.Add("can not find \data\synonyms.txt")
+            DupChecker.error_log.Add("can not find \data\synonyms.txt")
         End If
 
     End Sub

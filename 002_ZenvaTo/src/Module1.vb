@@ -39,6 +39,10 @@ Module Module1
     Public logfile As New System.IO.StreamWriter("exisecholog.txt", True)
     Public cancel_threads As Boolean
     ''' <summary>
+    ''' Messages of the word-list loaders (articles, custom, honorific_prefix, synonyms).
+    ''' </summary>
+    Public error_log As New List(Of String)
+    ''' <summary>
     ''' Counts rows finished in the current pass for progress lines; it is reset before each pass.
     ''' </summary>
     Private records_processed As Integer
@@ -53,39 +57,6 @@ Module Module1
     ''' </summary>
     Private Output_list As New List(Of List(Of reporting_rec))
     Private thread_list As New List(Of mythreads)
-    ''' <summary>
-    ''' Tracks one asynchronous delegate call: its IAsyncResult, the delegate that started it, and
-    ''' whether the wait loop has already closed its handle.
-    ''' </summary>
-    Public Class mythreads
-        Private _myIasyncresult As IAsyncResult
-        Private _caller As Object
-        Private _closedByMe As Boolean
-        Public Property closedByMe() As Boolean
-            Get
-                Return _closedByMe
-            End Get
-            Set(ByVal value As Boolean)
-                _closedByMe = value
-            End Set
-        End Property
-        Public Property myIasyncresult() As IAsyncResult
-            Get
-                Return _myIasyncresult
-            End Get
-            Set(ByVal value As IAsyncResult)
-                _myIasyncresult = value
-            End Set
-        End Property
-        Public Property caller() As Object
-            Get
-                Return _caller
-            End Get
-            Set(ByVal value As Object)
-                _caller = value
-            End Set
-        End Property
-    End Class
     ''' <summary>
     ''' 1-based output column positions to shade in Excel. They count Group# and Approximation, so
     ''' the first data column is position 3.

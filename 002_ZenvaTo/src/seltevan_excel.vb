@@ -18,6 +18,42 @@ Public Class seltevan_excel
     Private Delegate Function return_excel_workbooks_del(ByVal excel_filename As String) As List(Of String)
     Private Delegate Function return_excel_columns_del(ByVal excel_filename As String, ByVal workbook As String) As String
 
+    ''' <summary>
+    ''' Runs return_excel_workbooks on a thread-pool thread while the bar steps, as
+    ''' data_table_to_seltevan.get_data_backgroundp does. worksheets gets the sheet names, or
+    ''' Nothing when the workbook cannot be read.
+    ''' </summary>
+    Public Shared Sub return_excel_workbooks_background(ByVal excel_filename As String, ByRef worksheets As List(Of String), ByRef TSP As Windows.Forms.ToolStripProgressBar)
+        Dim dd As New return_excel_workbooks_del(AddressOf return_excel_workbooks)
+        Dim ar As IAsyncResult = dd.BeginInvoke(excel_filename, Nothing, Nothing)
+        wait_with_bar(ar, TSP)
+        worksheets = dd.EndInvoke(ar)
+        ar.AsyncWaitHandle.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Runs return_excel_columns in the background the same way; columns gets "1:N" or "".
+    ''' </summary>
+    Public Shared Sub return_excel_columns_background(ByVal excel_filename As String, ByVal workbook As String, ByVal hdrhastitles As Boolean, ByRef columns As String, ByRef TSP As Windows.Forms.ToolStripProgressBar)
+        Dim dd As New return_excel_columns_del(AddressOf return_excel_columns)
+        Dim ar As IAsyncResult = dd.BeginInvoke(excel_filename, workbook, Nothing, Nothing)
+        wait_with_bar(ar, TSP)
+        columns = dd.EndInvoke(ar)
+        ar.AsyncWaitHandle.Close()
+    End Sub
+
+    Private Shared Sub wait_with_bar(ByVal ar As IAsyncResult, ByVal TSP As Windows.Forms.ToolStripProgressBar)
+        TSP.Value = 0
+        While ar.IsCompleted = False
+            System.Threading.Thread.Sleep(120)
+            If TSP.Value = 100 Then
+                TSP.Value = 0
+            End If
+            TSP.Value = TSP.Value + 10
+        End While
+        TSP.Value = 0
+    End Sub
+
 
     ''' <summary>
     ''' Builds an OLE DB connection string for the file. ".xls" uses the Jet 4.0 provider and

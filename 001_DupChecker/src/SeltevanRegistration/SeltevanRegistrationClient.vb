@@ -21,8 +21,8 @@ Namespace SeltevanRegistration
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
     Public Class SeltevanRegistrationClient
-        Inherits System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration)
-        Implements DupChecker.SeltevanRegistration.ISeltevanRegistration
+        Inherits System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration)
+        Implements SeltevanRegistration.ISeltevanRegistration
         
         ''' <summary>
         ''' Each operation owns three fields: the Begin adapter, the End adapter and the completion
@@ -182,7 +182,7 @@ Namespace SeltevanRegistration
         ''' Faults and transport errors are thrown from here as FaultException,
         ''' CommunicationException or TimeoutException.
         ''' </summary>
-        Public Function test_wcf_service(ByVal value As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.test_wcf_service
+        Public Function test_wcf_service(ByVal value As String) As String Implements SeltevanRegistration.ISeltevanRegistration.test_wcf_service
             Return MyBase.Channel.test_wcf_service(value)
         End Function
         
@@ -192,12 +192,12 @@ Namespace SeltevanRegistration
         ''' any exception are delivered.
         ''' </summary>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function Begintest_wcf_service(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.Begintest_wcf_service
+        Public Function Begintest_wcf_service(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.Begintest_wcf_service
             Return MyBase.Channel.Begintest_wcf_service(value, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function Endtest_wcf_service(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.Endtest_wcf_service
+        Public Function Endtest_wcf_service(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.Endtest_wcf_service
             Return MyBase.Channel.Endtest_wcf_service(result)
         End Function
         
@@ -227,7 +227,7 @@ Namespace SeltevanRegistration
                 ' ClientBase always passes this callback the InvokeAsyncCompletedEventArgs it
                 ' built, so the cast matches. e.Results is the array from OnEndtest_wcf_service,
                 ' or Nothing when e.Error is set.
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent test_wcf_serviceCompleted(Me, New test_wcf_serviceCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -268,17 +268,17 @@ Namespace SeltevanRegistration
         ''' The version comes back as the service's raw string. No parsing or comparison happens in
         ''' this client.
         ''' </summary>
-        Public Function getLatestVersion(ByVal value As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.getLatestVersion
+        Public Function getLatestVersion(ByVal value As String) As String Implements SeltevanRegistration.ISeltevanRegistration.getLatestVersion
             Return MyBase.Channel.getLatestVersion(value)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BegingetLatestVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BegingetLatestVersion
+        Public Function BegingetLatestVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BegingetLatestVersion
             Return MyBase.Channel.BegingetLatestVersion(value, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndgetLatestVersion(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndgetLatestVersion
+        Public Function EndgetLatestVersion(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.EndgetLatestVersion
             Return MyBase.Channel.EndgetLatestVersion(result)
         End Function
         
@@ -294,7 +294,7 @@ Namespace SeltevanRegistration
         
         Private Sub OngetLatestVersionCompleted(ByVal state As Object)
             If (Not (Me.getLatestVersionCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent getLatestVersionCompleted(Me, New getLatestVersionCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -320,17 +320,17 @@ Namespace SeltevanRegistration
         ''' Date and version arrive together in one String. This client does not split or parse
         ''' them, so the caller must interpret the service's format.
         ''' </summary>
-        Public Function getMachineExpirationDateAndVersion(ByVal value As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.getMachineExpirationDateAndVersion
+        Public Function getMachineExpirationDateAndVersion(ByVal value As String) As String Implements SeltevanRegistration.ISeltevanRegistration.getMachineExpirationDateAndVersion
             Return MyBase.Channel.getMachineExpirationDateAndVersion(value)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BegingetMachineExpirationDateAndVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BegingetMachineExpirationDateAndVersion
+        Public Function BegingetMachineExpirationDateAndVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BegingetMachineExpirationDateAndVersion
             Return MyBase.Channel.BegingetMachineExpirationDateAndVersion(value, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndgetMachineExpirationDateAndVersion(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndgetMachineExpirationDateAndVersion
+        Public Function EndgetMachineExpirationDateAndVersion(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.EndgetMachineExpirationDateAndVersion
             Return MyBase.Channel.EndgetMachineExpirationDateAndVersion(result)
         End Function
         
@@ -346,7 +346,7 @@ Namespace SeltevanRegistration
         
         Private Sub OngetMachineExpirationDateAndVersionCompleted(ByVal state As Object)
             If (Not (Me.getMachineExpirationDateAndVersionCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent getMachineExpirationDateAndVersionCompleted(Me, New getMachineExpirationDateAndVersionCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -372,17 +372,17 @@ Namespace SeltevanRegistration
         ''' The CompositeType is serialized as a data contract for the request, and the reply is
         ''' deserialized into a CompositeType.
         ''' </summary>
-        Public Function GetDataUsingDataContract(ByVal composite As CompositeType) As CompositeType Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.GetDataUsingDataContract
+        Public Function GetDataUsingDataContract(ByVal composite As CompositeType) As CompositeType Implements SeltevanRegistration.ISeltevanRegistration.GetDataUsingDataContract
             Return MyBase.Channel.GetDataUsingDataContract(composite)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginGetDataUsingDataContract(ByVal composite As CompositeType, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginGetDataUsingDataContract
+        Public Function BeginGetDataUsingDataContract(ByVal composite As CompositeType, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginGetDataUsingDataContract
             Return MyBase.Channel.BeginGetDataUsingDataContract(composite, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndGetDataUsingDataContract(ByVal result As System.IAsyncResult) As CompositeType Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndGetDataUsingDataContract
+        Public Function EndGetDataUsingDataContract(ByVal result As System.IAsyncResult) As CompositeType Implements SeltevanRegistration.ISeltevanRegistration.EndGetDataUsingDataContract
             Return MyBase.Channel.EndGetDataUsingDataContract(result)
         End Function
         
@@ -400,7 +400,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnGetDataUsingDataContractCompleted(ByVal state As Object)
             If (Not (Me.GetDataUsingDataContractCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent GetDataUsingDataContractCompleted(Me, New GetDataUsingDataContractCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -428,17 +428,17 @@ Namespace SeltevanRegistration
         ''' Returns the service's us_state array as received, with no sorting or filtering in this
         ''' client.
         ''' </summary>
-        Public Function SeltevanWS_Get_us_states() As us_state() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_us_states
+        Public Function SeltevanWS_Get_us_states() As us_state() Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_us_states
             Return MyBase.Channel.SeltevanWS_Get_us_states
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_Get_us_states(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_us_states
+        Public Function BeginSeltevanWS_Get_us_states(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_us_states
             Return MyBase.Channel.BeginSeltevanWS_Get_us_states(callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_Get_us_states(ByVal result As System.IAsyncResult) As us_state() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_us_states
+        Public Function EndSeltevanWS_Get_us_states(ByVal result As System.IAsyncResult) As us_state() Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_us_states
             Return MyBase.Channel.EndSeltevanWS_Get_us_states(result)
         End Function
         
@@ -457,7 +457,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_Get_us_statesCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_Get_us_statesCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_Get_us_statesCompleted(Me, New SeltevanWS_Get_us_statesCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -485,17 +485,17 @@ Namespace SeltevanRegistration
         ''' Returns the world_country array as received, with no sorting or filtering in this
         ''' client.
         ''' </summary>
-        Public Function SeltevanWS_Get_world_countries() As world_country() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_world_countries
+        Public Function SeltevanWS_Get_world_countries() As world_country() Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_world_countries
             Return MyBase.Channel.SeltevanWS_Get_world_countries
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_Get_world_countries(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_world_countries
+        Public Function BeginSeltevanWS_Get_world_countries(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_world_countries
             Return MyBase.Channel.BeginSeltevanWS_Get_world_countries(callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_Get_world_countries(ByVal result As System.IAsyncResult) As world_country() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_world_countries
+        Public Function EndSeltevanWS_Get_world_countries(ByVal result As System.IAsyncResult) As world_country() Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_world_countries
             Return MyBase.Channel.EndSeltevanWS_Get_world_countries(result)
         End Function
         
@@ -513,7 +513,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_Get_world_countriesCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_Get_world_countriesCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_Get_world_countriesCompleted(Me, New SeltevanWS_Get_world_countriesCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -541,17 +541,17 @@ Namespace SeltevanRegistration
         ''' Sends the key and the registration id, and returns the service's string reply without
         ''' inspecting it.
         ''' </summary>
-        Public Function SeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_get_product_registration
+        Public Function SeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer) As String Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_get_product_registration
             Return MyBase.Channel.SeltevanWS_get_product_registration(seltevan_key, registration_id)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_get_product_registration
+        Public Function BeginSeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_get_product_registration
             Return MyBase.Channel.BeginSeltevanWS_get_product_registration(seltevan_key, registration_id, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_get_product_registration(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_get_product_registration
+        Public Function EndSeltevanWS_get_product_registration(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_get_product_registration
             Return MyBase.Channel.EndSeltevanWS_get_product_registration(result)
         End Function
         
@@ -570,7 +570,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_get_product_registrationCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_get_product_registrationCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_get_product_registrationCompleted(Me, New SeltevanWS_get_product_registrationCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -600,17 +600,17 @@ Namespace SeltevanRegistration
         ''' Returns the seltevan_product_registration that the service sends for the given
         ''' seltevan_key, deserialized from the reply.
         ''' </summary>
-        Public Function SeltevanWS_placeholder(ByVal seltevan_key As String) As seltevan_product_registration Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholder
+        Public Function SeltevanWS_placeholder(ByVal seltevan_key As String) As seltevan_product_registration Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholder
             Return MyBase.Channel.SeltevanWS_placeholder(seltevan_key)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_placeholder(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholder
+        Public Function BeginSeltevanWS_placeholder(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholder
             Return MyBase.Channel.BeginSeltevanWS_placeholder(seltevan_key, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_placeholder(ByVal result As System.IAsyncResult) As seltevan_product_registration Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholder
+        Public Function EndSeltevanWS_placeholder(ByVal result As System.IAsyncResult) As seltevan_product_registration Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholder
             Return MyBase.Channel.EndSeltevanWS_placeholder(result)
         End Function
         
@@ -626,7 +626,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_placeholderCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_placeholderCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_placeholderCompleted(Me, New SeltevanWS_placeholderCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -653,17 +653,17 @@ Namespace SeltevanRegistration
         ''' <summary>
         ''' Returns the MachineProductUsage that the service sends for the given seltevan_key.
         ''' </summary>
-        Public Function SeltevanWS_placeholderForMachine(ByVal seltevan_key As String) As MachineProductUsage Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholderForMachine
+        Public Function SeltevanWS_placeholderForMachine(ByVal seltevan_key As String) As MachineProductUsage Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholderForMachine
             Return MyBase.Channel.SeltevanWS_placeholderForMachine(seltevan_key)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_placeholderForMachine(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholderForMachine
+        Public Function BeginSeltevanWS_placeholderForMachine(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholderForMachine
             Return MyBase.Channel.BeginSeltevanWS_placeholderForMachine(seltevan_key, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_placeholderForMachine(ByVal result As System.IAsyncResult) As MachineProductUsage Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholderForMachine
+        Public Function EndSeltevanWS_placeholderForMachine(ByVal result As System.IAsyncResult) As MachineProductUsage Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholderForMachine
             Return MyBase.Channel.EndSeltevanWS_placeholderForMachine(result)
         End Function
         
@@ -679,7 +679,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_placeholderForMachineCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_placeholderForMachineCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_placeholderForMachineCompleted(Me, New SeltevanWS_placeholderForMachineCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -708,17 +708,17 @@ Namespace SeltevanRegistration
         ''' inspection, so any success or failure the service writes into it reaches the caller as
         ''' plain text.
         ''' </summary>
-        Public Function SeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_register_product
+        Public Function SeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String) As String Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_register_product
             Return MyBase.Channel.SeltevanWS_register_product(inreg, product_code)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_register_product
+        Public Function BeginSeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_register_product
             Return MyBase.Channel.BeginSeltevanWS_register_product(inreg, product_code, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_register_product(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_register_product
+        Public Function EndSeltevanWS_register_product(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_register_product
             Return MyBase.Channel.EndSeltevanWS_register_product(result)
         End Function
         
@@ -737,7 +737,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_register_productCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_register_productCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_register_productCompleted(Me, New SeltevanWS_register_productCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -765,17 +765,17 @@ Namespace SeltevanRegistration
         ''' Takes the same argument order as registration: inreg first, then product_code. The reply
         ''' string is returned unchanged.
         ''' </summary>
-        Public Function SeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_deauthorize_product
+        Public Function SeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String) As String Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_deauthorize_product
             Return MyBase.Channel.SeltevanWS_deauthorize_product(inreg, product_code)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_deauthorize_product
+        Public Function BeginSeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_deauthorize_product
             Return MyBase.Channel.BeginSeltevanWS_deauthorize_product(inreg, product_code, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_deauthorize_product(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_deauthorize_product
+        Public Function EndSeltevanWS_deauthorize_product(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_deauthorize_product
             Return MyBase.Channel.EndSeltevanWS_deauthorize_product(result)
         End Function
         
@@ -794,7 +794,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_deauthorize_productCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_deauthorize_productCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_deauthorize_productCompleted(Me, New SeltevanWS_deauthorize_productCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -821,17 +821,17 @@ Namespace SeltevanRegistration
         ''' <summary>
         ''' Sends inError as a single string. The service's reply is returned unchanged.
         ''' </summary>
-        Public Function SeltevanWS_report_error(ByVal inError As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_report_error
+        Public Function SeltevanWS_report_error(ByVal inError As String) As String Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_report_error
             Return MyBase.Channel.SeltevanWS_report_error(inError)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_report_error(ByVal inError As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_report_error
+        Public Function BeginSeltevanWS_report_error(ByVal inError As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_report_error
             Return MyBase.Channel.BeginSeltevanWS_report_error(inError, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_report_error(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_report_error
+        Public Function EndSeltevanWS_report_error(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_report_error
             Return MyBase.Channel.EndSeltevanWS_report_error(result)
         End Function
         
@@ -847,7 +847,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_report_errorCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_report_errorCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_report_errorCompleted(Me, New SeltevanWS_report_errorCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
@@ -875,17 +875,17 @@ Namespace SeltevanRegistration
         ''' Takes a whole errorTbl object, unlike SeltevanWS_report_error, which takes a string. The
         ''' reply is returned unchanged.
         ''' </summary>
-        Public Function SeltevanWS_dummy_error(ByVal inError As errorTbl) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_dummy_error
+        Public Function SeltevanWS_dummy_error(ByVal inError As errorTbl) As String Implements SeltevanRegistration.ISeltevanRegistration.SeltevanWS_dummy_error
             Return MyBase.Channel.SeltevanWS_dummy_error(inError)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_dummy_error(ByVal inError As errorTbl, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_dummy_error
+        Public Function BeginSeltevanWS_dummy_error(ByVal inError As errorTbl, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_dummy_error
             Return MyBase.Channel.BeginSeltevanWS_dummy_error(inError, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_dummy_error(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_dummy_error
+        Public Function EndSeltevanWS_dummy_error(ByVal result As System.IAsyncResult) As String Implements SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_dummy_error
             Return MyBase.Channel.EndSeltevanWS_dummy_error(result)
         End Function
         
@@ -903,7 +903,7 @@ Namespace SeltevanRegistration
         
         Private Sub OnSeltevanWS_dummy_errorCompleted(ByVal state As Object)
             If (Not (Me.SeltevanWS_dummy_errorCompletedEvent) Is Nothing) Then
-                Dim e As System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
+                Dim e As System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs = CType(state,System.ServiceModel.ClientBase(Of SeltevanRegistration.ISeltevanRegistration).InvokeAsyncCompletedEventArgs)
                 RaiseEvent SeltevanWS_dummy_errorCompleted(Me, New SeltevanWS_dummy_errorCompletedEventArgs(e.Results, e.Error, e.Cancelled, e.UserState))
             End If
         End Sub
