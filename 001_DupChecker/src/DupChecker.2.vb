@@ -302,7 +302,7 @@ Partial Public Class DupChecker
             vl_connection.output_to = "E"c
         End If
 
-        AddHandler LLexisecho.LinkClicked, AddressOf gotoexisecho
+        AddHandler LLeldedor.LinkClicked, AddressOf gotoexisecho
 
         reset_columns_description()
 

@@ -61,14 +61,13 @@ Partial Public Class DupChecker
 #Region "Public Variables"
 
     ''' <summary>
-    ''' Declared without New, so it is Nothing until assigned. Callers must create the list before
-    ''' adding columns to it.
+    ''' Starts empty; a saved column list read at start replaces it.
     ''' </summary>
-    Public vl_columns As List(Of columns)          'List that holds table columns.
+    Public vl_columns As New List(Of columns)          'List that holds table columns.
     ''' <summary>
-    ''' Also Nothing until assigned, and kept as a separate list reference from vl_columns.
+    ''' Also starts empty, and is kept as a separate list reference from vl_columns.
     ''' </summary>
-    Public vl_displayed_columns As List(Of columns)
+    Public vl_displayed_columns As New List(Of columns)
 
     ''' <summary>
     ''' Nothing until assigned, so it must be set before any member is used.
@@ -102,13 +101,13 @@ Partial Public Class DupChecker
 
 #Region "Private Variables"
     ''' <summary>
-    ''' Nothing until loaded, so code that reads rows must check for Nothing before use.
+    ''' Empty until loaded.
     ''' </summary>
-    Private src As DataTable
+    Private src As New DataTable
     ''' <summary>
-    ''' A second DataTable held separately from src, also Nothing until loaded.
+    ''' A second DataTable held separately from src, also empty until loaded.
     ''' </summary>
-    Private src2 As DataTable
+    Private src2 As New DataTable
 
     Private trigGUID As String
     Private sGUID As String
