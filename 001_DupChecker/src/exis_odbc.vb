@@ -1,15 +1,15 @@
 Imports System.Data.SqlClient
 
 Public Class seltevan_odbc
-    Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As Integer) As Short
-    Private Declare Function SQLDataSources Lib "ODBC32.DLL" Alias "SQLDataSources" (ByVal henv As Integer, ByVal fDirection As Int16, ByVal szDSN As String, ByVal cbDSNMax As Short, ByRef pcbDSN As Short, ByVal szDescription As String, ByVal cbDescriptionMax As Short, ByRef pcbDescription As Short) As Short
+    Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As IntPtr) As Short
+    Private Declare Function SQLDataSources Lib "ODBC32.DLL" Alias "SQLDataSources" (ByVal henv As IntPtr, ByVal fDirection As Int16, ByVal szDSN As String, ByVal cbDSNMax As Short, ByRef pcbDSN As Short, ByVal szDescription As String, ByVal cbDescriptionMax As Short, ByRef pcbDescription As Short) As Short
     Private Const SQL_SUCCESS As Integer = 0
     Private Const SQL_FETCH_NEXT As Integer = 1
 
 
     Public Shared Sub brirera_test()
 
-        Dim i As Integer
+        Dim i As IntPtr
         Dim DSN As String
         Dim driver As String
         Dim lnDSN As Int16
@@ -41,7 +41,7 @@ Public Class seltevan_odbc
 
     Public Shared Function GetUserSystemDSN() As List(Of String)
         Dim DSN_LIST As New List(Of String)
-        Dim i As Integer
+        Dim i As IntPtr
         Dim DSN As String
         Dim driver As String
         Dim lnDSN As Int16

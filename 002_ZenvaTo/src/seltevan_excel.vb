@@ -398,7 +398,7 @@ Public Class seltevan_excel
             Dim EffectiveMaxRows As Integer = DirectCast(xlWorkbook.Worksheets(workbook), Excel.Worksheet).UsedRange.Rows.Count
             ' The array starts one column wide. ReDim Preserve can only resize the last dimension,
             ' which is why columns are the second index.
-            Dim mydata_array(EffectiveMaxRows - 1, 0) As String
+            Dim mydata_array(EffectiveMaxRows - hdrhastitles_decval, 0) As String
 
 
 

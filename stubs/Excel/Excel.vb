@@ -129,19 +129,34 @@ Public Class Workbook
 End Class
 
 Public Class Sheets
-    Inherits List(Of Worksheet)
+    Implements IEnumerable
+    Private ReadOnly m_sheets As New List(Of Worksheet)
+
+    Public ReadOnly Property Count As Integer
+        Get
+            Return m_sheets.Count
+        End Get
+    End Property
 
     ''' <summary>A sheet by its 1-based number or by its name; an unknown name throws.</summary>
-    Default Public Overloads ReadOnly Property Item(ByVal Index As Object) As Object
+    Default Public ReadOnly Property Item(ByVal Index As Object) As Object
         Get
             If TypeOf Index Is String Then
-                Dim found As Worksheet = Me.FirstOrDefault(Function(s) s.Name = CStr(Index))
+                Dim found As Worksheet = m_sheets.FirstOrDefault(Function(s) s.Name = CStr(Index))
                 If found Is Nothing Then Throw New ArgumentException("No worksheet named " & CStr(Index))
                 Return found
             End If
-            Return MyBase.Item(CInt(Index) - 1)
+            Return m_sheets(CInt(Index) - 1)
         End Get
     End Property
+
+    Friend Sub Add(ByVal sheet As Worksheet)
+        m_sheets.Add(sheet)
+    End Sub
+
+    Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+        Return m_sheets.GetEnumerator()
+    End Function
 End Class
 
 Public Class Worksheet

@@ -1,0 +1,124 @@
+Imports DupChecker
+Imports Excel = Microsoft.Office.Interop.Excel
+
+''' <summary>
+''' Jobs 2-9: each source loads through data_table_to_seltevan as the main window's Test does, with
+''' an exisf040 filled as the form fills it; then the loaders' error paths.
+''' </summary>
+Public Class DataSourceTests
+
+    Private Shared Function Rows(ByVal table As DataTable) As String()
+        Return table.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub FlatFile_WithTitlesAndQualifier_LoadsRows()
+        Dim file = Path.Combine(NewFolder(), "people.csv")
+        IO.File.WriteAllText(file, "name;city" & vbCrLf & """Smith; John"";Boston" & vbCrLf & "Jones;Denver" & vbCrLf)
+        Dim con As New exisf040 With {.type = "F"c, .file_name = file, .delimiter_type = ";"c, .text_qualifier = """"c, .skip_first_record = True, .firstLineNumberInATextFile = "1"}
+        Dim table = data_table_to_seltevan.get_data(con, 20)
+        Assert.Equal({"name", "city"}, table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal({"Smith; John|Boston", "Jones|Denver"}, Rows(table))
+        Dim arr = data_table_to_seltevan.get_data_array(con, 0)
+        Assert.Equal("Jones", arr(2, 0))
+    End Sub
+
+    <Fact>
+    Public Sub XmlFile_LoadsRows()
+        Dim file = Path.Combine(NewFolder(), "people.xml")
+        IO.File.WriteAllText(file, "<people><person><name>John Smith</name><city>Boston</city></person><person><name>Mary Jones</name><city>Denver</city></person></people>")
+        Dim con As New exisf040 With {.type = "X"c, .file_name = file}
+        Assert.Equal({"John Smith|Boston", "Mary Jones|Denver"}, Rows(data_table_to_seltevan.get_data(con, 20)))
+    End Sub
+
+    <Fact>
+    Public Sub AclFile_CutsRecordsByDictionary()
+        Dim folder = NewFolder()
+        Dim dictionary = Path.Combine(folder, "people.acl")
+        IO.File.WriteAllText(dictionary, "^FORMAT People People x people.fil" & vbCrLf & "^LAYOUT People 16" & vbCrLf & "NAME ASCII 1 10" & vbCrLf & "CITY ASCII 11 6" & vbCrLf & "^REPORT end" & vbCrLf)
+        IO.File.WriteAllText(Path.Combine(folder, "people.fil"), "John SmithBostonMary JonesDenver")
+        Dim con As New exisf040 With {.type = "C"c, .file_name = Path.Combine(folder, "people.fil"), .table_name = "people.fil", .acl_dictionary_file_name = dictionary}
+        Dim table = data_table_to_seltevan.get_data(con, 20)
+        Assert.Equal({"NAME", "CITY"}, table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal({"John Smith|Boston", "Mary Jones|Denver"}, Rows(table))
+    End Sub
+
+    <Fact>
+    Public Sub Odbc_Dsn_ListedAndLoadsTableViewAndSql()
+        Assert.Contains("dupcheck_maria", seltevan_odbc.GetUserSystemDSN())
+        Dim con As New exisf040 With {.type = "O"c, .dsn = "dupcheck_maria", .user_id = "", .password = "", .sql_text = "", .ODBC_type_selection = "T"c, .table_name = "people"}
+        Assert.Equal(5, data_table_to_seltevan.get_data(con, 20).Rows.Count)
+        con.ODBC_type_selection = "V"c
+        con.table_name = "people_view"
+        Assert.Equal(2, data_table_to_seltevan.get_data(con, 20).Columns.Count)
+        con.ODBC_type_selection = "S"c
+        con.sql_text = "SELECT name FROM people WHERE id = '3'"
+        Assert.Equal({"Mary Jones"}, Rows(data_table_to_seltevan.get_data(con, 20)))
+    End Sub
+
+    <Fact>
+    Public Sub PostgreSql_LoadsTableThroughNamedDriver()
+        Dim con As New exisf040 With {.type = "P"c, .server = "127.0.0.1", .port = "5432", .database = "dupcheck", .user_id = "dupcheck", .password = "dupcheck", .sql_text = "",
+                                      .ODBC_type_selection = "T"c, .table_name = """people"""}
+        Dim arr = data_table_to_seltevan.get_data_array(con, 0, 2, False)
+        Assert.Equal("name", arr(0, 1))
+        Assert.Equal(5, arr.GetUpperBound(0))
+    End Sub
+
+    Private Shared Function WriteWorkbook(ByVal file As String) As String
+        Dim app As New Excel.ApplicationClass
+        Dim book = app.Workbooks.Add("")
+        Dim sheet = CType(book.ActiveSheet, Excel.Worksheet)
+        sheet.Name = "People"
+        Dim cells = {{"name", "city"}, {"John Smith", "Boston"}, {"Mary Jones", "Denver"}}
+        For r = 0 To 2
+            For c = 0 To 1
+                sheet.Cells(r + 1, c + 1) = cells(r, c)
+            Next
+        Next
+        book.SaveAs(file)
+        app.Quit()
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub Excel_WorkbookWithAndWithoutTitles_LoadsSheet()
+        Dim file = WriteWorkbook(Path.Combine(NewFolder(), "people.xlsx"))
+        Assert.Equal({"People"}, seltevan_excel.return_excel_workbooks(file))
+        Dim con As New exisf040 With {.type = "E"c, .file_name = file, .worksheet = "People", .skip_first_record = True,
+                                      .worksheet_columns = seltevan_excel.return_excel_columns(file, "People")}
+        Dim table = data_table_to_seltevan.get_data(con, 20)
+        Assert.Equal("name", table.Columns(0).ColumnName)
+        Assert.Equal({"John Smith|Boston", "Mary Jones|Denver"}, Rows(table))
+        Dim arr = data_table_to_seltevan.get_data_array(con, 0)
+        Assert.Equal("Mary Jones", arr(2, 0))
+
+        con.skip_first_record = False
+        Assert.Equal(3, data_table_to_seltevan.get_data(con, 20).Rows.Count)
+        arr = data_table_to_seltevan.get_data_array(con, 0)
+        Assert.Equal("1", arr(0, 0))
+        Assert.Equal("name", arr(1, 0))
+        Assert.Equal("Mary Jones", arr(3, 0))
+    End Sub
+
+    <Fact>
+    Public Sub Loaders_ReportTheirErrors()
+        Dim folder = NewFolder()
+        ' A missing worksheet.
+        Dim book = WriteWorkbook(Path.Combine(folder, "people.xlsx"))
+        Dim excel As New exisf040 With {.type = "E"c, .file_name = book, .worksheet = "Nope", .worksheet_columns = "1:2", .skip_first_record = True}
+        Assert.Equal("ERROR", data_table_to_seltevan.get_data(excel, 20).TableName)
+        Assert.Equal("Error", data_table_to_seltevan.get_data_array(excel, 0)(0, 0))
+        ' A missing flat file.
+        Dim flat As New exisf040 With {.type = "F"c, .file_name = Path.Combine(folder, "none.csv"), .delimiter_type = ","c, .skip_first_record = True, .firstLineNumberInATextFile = "1"}
+        Assert.Throws(Of FileNotFoundException)(Function() data_table_to_seltevan.get_data_array(flat, 0))
+        ' A line with too few fields is left out.
+        flat.file_name = Path.Combine(folder, "short.csv")
+        IO.File.WriteAllText(flat.file_name, "a,b,c" & vbCrLf & "1,2,3" & vbCrLf & "4,5" & vbCrLf & "6,7,8" & vbCrLf)
+        Assert.Equal({"1|2|3", "6|7|8"}, Rows(data_table_to_seltevan.get_data(flat, 20)))
+        ' A DSN that does not exist.
+        Dim odbc As New exisf040 With {.type = "O"c, .dsn = "no_such_dsn", .user_id = "", .password = "", .sql_text = "", .ODBC_type_selection = "T"c, .table_name = "people"}
+        Assert.Equal("ERROR", data_table_to_seltevan.get_data_array(odbc, 0)(0, 0))
+    End Sub
+
+End Class
