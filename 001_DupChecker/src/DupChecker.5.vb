@@ -45,6 +45,7 @@ Partial Public Class DupChecker
         If TrBtrackbar.Value + 10 <= 100 Then
             TrBtrackbar.Value = TrBtrackbar.Value + 10
             TBvalue.Text = TrBtrackbar.Value.ToString
+            vl_connection.trackball_field = TrBtrackbar.Value
         End If
 
     End Sub
@@ -56,6 +57,7 @@ Partial Public Class DupChecker
 
             TrBtrackbar.Value = TrBtrackbar.Value - 10
             TBvalue.Text = TrBtrackbar.Value.ToString
+            vl_connection.trackball_field = TrBtrackbar.Value
 
         End If
 
