@@ -380,13 +380,13 @@ Public Class FindDuplicatesBatch
                 Dim sw3 As New IO.StringWriter
                 serializer1.Serialize(sw3, dup_checker.vl_columns)
 
-                sw1.WriteLine(Replace(sw3.ToString, vbCrLf, ""))
+                sw1.WriteLine(Replace(Replace(sw3.ToString, vbCrLf, ""), vbLf, ""))
 
                 Dim serializer2 As New System.Xml.Serialization.XmlSerializer(GetType(List(Of columns)))
                 Dim sw4 As New IO.StringWriter
                 serializer1.Serialize(sw4, dup_checker.vl_displayed_columns)
 
-                sw1.WriteLine(Replace(sw4.ToString, vbCrLf, ""))
+                sw1.WriteLine(Replace(Replace(sw4.ToString, vbCrLf, ""), vbLf, ""))
 
                 sw1.Close()
 

@@ -193,7 +193,7 @@ Module Module1
             If vl_connection.reporting_interval = Nothing Then
                 vl_connection.reporting_interval = 100
             End If
-            If vl_connection.batch_output_to = Nothing Then vl_connection.output_to = "F"
+            If vl_connection.batch_output_to = Nothing Then vl_connection.batch_output_to = "F"
             If String.IsNullOrEmpty(outputfile) Then
                 ' Without -f, the next free name under a results folder of the current directory
                 ' is used. With -f, an existing file is deleted first, and a failed delete is only
@@ -1244,7 +1244,7 @@ unregistered:
     End Sub
     ''' <summary>
     ''' Text mode joins with batch_output_delimiter and wraps a value in the text qualifier when
-    ''' output_delimiter occurs in it after its first character. Excel mode joins with
+    ''' that delimiter occurs in it after its first character. Excel mode joins with
     ''' "&lt;SEP!&gt;", so a value containing that text splits into extra cells. An empty
     ''' accumulator returns the value alone, without a leading delimiter.
     ''' </summary>
@@ -1252,7 +1252,7 @@ unregistered:
         Dim tstring As String = inresval
         If vl_connection.batch_output_to = "F" Then
 
-            If (Not DBNull.Value.Equals(thisresval) AndAlso Not thisresval Is Nothing AndAlso thisresval.IndexOf(vl_connection.output_delimiter) > 0) Then
+            If (Not DBNull.Value.Equals(thisresval) AndAlso Not thisresval Is Nothing AndAlso thisresval.IndexOf(vl_connection.batch_output_delimiter) > 0) Then
                 thisresval = vl_connection.batch_output_text_qualifier & thisresval & vl_connection.batch_output_text_qualifier
             End If
             If String.IsNullOrEmpty(tstring) Then
