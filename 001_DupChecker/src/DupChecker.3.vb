@@ -540,7 +540,9 @@ Partial Public Class DupChecker
     Sub fill_selected_search_values()
         'actively fill components column search values, to prepare values for saving
         Dim count_columns As Integer = 1
-        For Each col As columns In vl_columns
+        ' Only columns that are not filter-only have a search box, numbered as
+        ' reset_columns_description numbers them.
+        For Each col As columns In vl_columns.Where(Function(c) c.filter_only = False)
             Try
                 ' When no control has this name, Item returns Nothing and reading Text throws. The
                 ' Catch then leaves search_value unchanged.

@@ -217,10 +217,11 @@ Partial Public Class DupChecker
                     BackgroundWorker1.ReportProgress(0, "Sorting")
 
                     ' Brackets let column names containing spaces or symbols parse in the Sort
-                    ' expression. Each qualifying column replaces the previous sort, so the last
-                    ' one in vl_columns decides the order.
+                    ' expression. The first qualifying column decides the order, the one whose
+                    ' prefix check_row's early stop relies on.
                     src.DefaultView.Sort = "[" & src.Columns(c.col_number).ColumnName & "]"
                     originaldatasource = src.DefaultView
+                    Exit For
                 End If
             Next
             If vl_connection.trigram = True Then searchtrigrams = fuzzysearch.trigram(searchvalue, 3)
