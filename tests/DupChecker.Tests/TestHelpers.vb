@@ -57,3 +57,52 @@ Public Module TestHelpers
     End Function
 
 End Module
+
+''' <summary>The people of the user's flat file: near-duplicate names and addresses.</summary>
+Public Module PeopleFile
+
+    Public Function WritePeople(ByVal folder As String) As String
+        Dim file = Path.Combine(folder, "people.csv")
+        IO.File.WriteAllText(file, String.Join(vbLf, {"id,name,address,city", "1,John Smith,12 Oak Street,Boston", "2,Jon Smyth,12 Oak St,Boston",
+            "3,Mary Jones,4 Elm Road,Denver", "4,Peter Brown,9 Pine Lane,Austin", "5,Mary Jonas,4 Elm Rd,Denver",
+            "6,Catherine Miller,77 Lake Ave,Chicago", "7,Kathryn Miller,77 Lake Avenue,Chicago", "8,Robert King,1 Hill Rd,Seattle"}) & vbLf)
+        Return file
+    End Function
+
+    Public Function SearchColumn(ByVal number As Integer, ByVal name As String) As Global.DupChecker.columns
+        Return New Global.DupChecker.columns With {.col_number = number, .col_name = name, .ignore_case = True, .remove_punctuation = True,
+                                                   .remove_consecutive_blanks = True, .changed = True}
+    End Function
+
+    ''' <summary>
+    ''' What the user sets on the main window: the flat file as source, name and address as the
+    ''' search columns, then the search boxes that step 3 builds for them.
+    ''' </summary>
+    Public Sub UsePeople(ByVal form As Global.DupChecker.DupChecker, ByVal folder As String)
+        form.vl_connection.type = "F"c
+        form.vl_connection.file_name = WritePeople(folder)
+        form.vl_connection.delimiter_type = ","c
+        form.vl_connection.skip_first_record = True
+        form.vl_connection.firstLineNumberInATextFile = "1"
+        form.vl_columns.Clear()
+        form.vl_columns.Add(SearchColumn(1, "name"))
+        form.vl_columns.Add(SearchColumn(2, "address"))
+        form.reset_columns_description()
+    End Sub
+
+    ''' <summary>Clicks one of the window's own (private) buttons.</summary>
+    Public Sub Click(ByVal form As Form, ByVal button As String)
+        CType(form.GetType().GetField("_" & button, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form), Button).PerformClick()
+    End Sub
+
+    ''' <summary>Lets the window's message loop run until the condition holds (at most 60 s).</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(60)
+        While Not condition() AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(condition())
+    End Sub
+
+End Module
