@@ -629,6 +629,16 @@ Partial Public Class DupChecker
         End If
     End Sub
 
+    Private Sub CMBdatabasenames_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMBdatabasenames.DropDown
+        update_cmb_database_names(vl_connection.database)
+    End Sub
+
+    Private Sub CMBdatabasenames_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMBdatabasenames.SelectedIndexChanged
+        If initial_load = False Then
+            vl_connection.database = CMBdatabasenames.Text
+        End If
+    End Sub
+
     Private Sub RBtab_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBtab.CheckedChanged
         If initial_load = False Then
             vl_connection.delimiter_type = ControlChars.Tab
