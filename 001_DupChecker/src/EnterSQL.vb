@@ -42,7 +42,7 @@ Public Class EnterSQL
     ''' </summary>
     Private Sub BTtestodbc_Click(sender As System.Object, e As System.EventArgs) Handles GNBtestodbc.Click
         update_main()
-        test_connection(vl_dupchecker.vl_connection.ODBC_type_selection)
+        test_connection(vl_dupchecker.vl_connection.type)
     End Sub
     Private Sub test_connection(con_type As Char)
         ' Each click opens a new modeless window; nothing here closes it.
