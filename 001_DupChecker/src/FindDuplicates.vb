@@ -653,7 +653,12 @@ unregistered:
                                                                        , trigram_rec, result_array, cancel_threads, j)
                     ' A group of one is only the record itself, so only groups of two or more are
                     ' kept.
-                    If results IsNot Nothing AndAlso results.Count > 1 Then output_list.Add(results)
+                    If results IsNot Nothing AndAlso results.Count > 1 Then
+                        ' output_list is shared by all third-pass workers, as in ZenvaTo's Module1.
+                        SyncLock output_list
+                            output_list.Add(results)
+                        End SyncLock
+                    End If
                     records_processed += 1
                     If records_processed > srcArr.GetUpperBound(0) Then
                         records_processed = records_processed
