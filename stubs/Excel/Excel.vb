@@ -13,8 +13,6 @@ End Enum
 
 Public Enum XlSaveAsAccessMode
     xlNoChange = 1
-    xlShared = 2
-    xlExclusive = 3
 End Enum
 
 Public Class Application
@@ -202,28 +200,33 @@ Public Class Worksheet
         End Get
     End Property
 
+    ''' <summary>One number a cell: row * 100000 + column (columns stop at 16384).</summary>
+    Private Shared Function CellKey(ByVal row As Integer, ByVal col As Integer) As Long
+        Return CLng(row) * 100000 + col
+    End Function
+
     Friend Function GetValue(ByVal row As Integer, ByVal col As Integer) As Object
         Dim v As Object = Nothing
-        m_values.TryGetValue(CLng(row) * 100000 + col, v)
+        m_values.TryGetValue(CellKey(row, col), v)
         Return v
     End Function
 
     Friend Sub SetValue(ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
         If value Is Nothing Then
-            m_values.Remove(CLng(row) * 100000 + col)
+            m_values.Remove(CellKey(row, col))
         Else
-            m_values(CLng(row) * 100000 + col) = value
+            m_values(CellKey(row, col)) = value
         End If
     End Sub
 
     Friend Function GetColor(ByVal row As Integer, ByVal col As Integer) As Object
         Dim v As Object = Nothing
-        m_colors.TryGetValue(CLng(row) * 100000 + col, v)
+        m_colors.TryGetValue(CellKey(row, col), v)
         Return v
     End Function
 
     Friend Sub SetColor(ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
-        m_colors(CLng(row) * 100000 + col) = value
+        m_colors(CellKey(row, col)) = value
     End Sub
 
     ''' <summary>The rows for MiniExcel: one dictionary a row, keyed by column letters.</summary>
@@ -305,21 +308,9 @@ Public Class Range
 
     Public Property NumberFormat As Object
 
-    Public ReadOnly Property Row As Integer
-        Get
-            Return m_row1
-        End Get
-    End Property
-
     Public ReadOnly Property Column As Integer
         Get
             Return m_col1
-        End Get
-    End Property
-
-    Public ReadOnly Property Count As Integer
-        Get
-            Return (m_row2 - m_row1 + 1) * (m_col2 - m_col1 + 1)
         End Get
     End Property
 
