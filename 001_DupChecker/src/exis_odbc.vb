@@ -3,8 +3,18 @@ Imports System.Data.SqlClient
 Public Class seltevan_odbc
     Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As IntPtr) As Short
     Private Declare Function SQLDataSources Lib "ODBC32.DLL" Alias "SQLDataSources" (ByVal henv As IntPtr, ByVal fDirection As Int16, ByVal szDSN As String, ByVal cbDSNMax As Short, ByRef pcbDSN As Short, ByVal szDescription As String, ByVal cbDescriptionMax As Short, ByRef pcbDescription As Short) As Short
+    Private Declare Function SQLAllocConnect Lib "ODBC32.DLL" (ByVal henv As IntPtr, ByRef hdbc As IntPtr) As Short
+    Private Declare Function SQLDriverConnect Lib "ODBC32.DLL" (ByVal hdbc As IntPtr, ByVal hwnd As IntPtr, ByVal szConnStrIn As String, ByVal cbConnStrIn As Short, ByVal szConnStrOut As IntPtr, ByVal cbConnStrOutMax As Short, ByRef pcbConnStrOut As Short, ByVal fDriverCompletion As Short) As Short
+    Private Declare Function SQLAllocStmt Lib "ODBC32.DLL" (ByVal hdbc As IntPtr, ByRef hstmt As IntPtr) As Short
+    Private Declare Function SQLTables Lib "ODBC32.DLL" (ByVal hstmt As IntPtr, ByVal szCatalogName As IntPtr, ByVal cbCatalogName As Short, ByVal szSchemaName As IntPtr, ByVal cbSchemaName As Short, ByVal szTableName As IntPtr, ByVal cbTableName As Short, ByVal szTableType As String, ByVal cbTableType As Short) As Short
+    Private Declare Function SQLFetch Lib "ODBC32.DLL" (ByVal hstmt As IntPtr) As Short
+    Private Declare Function SQLGetData Lib "ODBC32.DLL" (ByVal hstmt As IntPtr, ByVal icol As Short, ByVal fCType As Short, ByVal rgbValue As String, ByVal cbValueMax As IntPtr, ByRef pcbValue As IntPtr) As Short
+    Private Declare Function SQLDisconnect Lib "ODBC32.DLL" (ByVal hdbc As IntPtr) As Short
+    Private Declare Function SQLFreeHandle Lib "ODBC32.DLL" (ByVal fHandleType As Short, ByVal handle As IntPtr) As Short
     Private Const SQL_SUCCESS As Integer = 0
     Private Const SQL_FETCH_NEXT As Integer = 1
+    Private Const SQL_NTS As Short = -3
+    Private Const SQL_C_CHAR As Short = 1
 
 
     Public Shared Sub brirera_test()
@@ -149,6 +159,46 @@ Public Class seltevan_odbc
         Return output_connection
     End Function
 
+    ''' <summary>
+    ''' The tables ("tables") or views ("views") of the connection from ODBC's own catalog call,
+    ''' SQLTables: catalog, schema, name and type, the first four columns that GetSchema gives. The
+    ''' table stays empty when the connection fails.
+    ''' </summary>
+    Private Shared Function return_sqltables(ByVal exis_connection As exisf040, ByVal tabletype As String) As DataTable
+        Dim output_datatable As New DataTable
+        For Each column_name As String In {"TABLE_CAT", "TABLE_SCHEM", "TABLE_NAME", "TABLE_TYPE"}
+            output_datatable.Columns.Add(column_name)
+        Next
+        Dim env, dbc, stmt As IntPtr
+        Dim value As String
+        Dim length As IntPtr
+        Dim out_length As Short
+        SQLAllocEnv(env)
+        SQLAllocConnect(env, dbc)
+        ' Returns 0 and 1 are success and success with information. The last argument 0 never
+        ' prompts.
+        If SQLDriverConnect(dbc, IntPtr.Zero, get_odbc_connection(exis_connection).ConnectionString, SQL_NTS, IntPtr.Zero, 0, out_length, 0) >= 0 Then
+            SQLAllocStmt(dbc, stmt)
+            SQLTables(stmt, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, If(tabletype.ToLower = "views", "VIEW", "TABLE"), SQL_NTS)
+            While SQLFetch(stmt) = SQL_SUCCESS
+                Dim values As New List(Of String)
+                For i As Short = 1 To 4
+                    value = Space(1024)
+                    SQLGetData(stmt, i, SQL_C_CHAR, value, New IntPtr(1024), length)
+                    ' A NULL value reports the length -1 and becomes an empty string.
+                    values.Add(Left(value, Math.Max(0, length.ToInt32)))
+                Next
+                output_datatable.Rows.Add(values.ToArray)
+            End While
+            ' Handle types: 3 statement, 2 connection, 1 environment.
+            SQLFreeHandle(3, stmt)
+            SQLDisconnect(dbc)
+        End If
+        SQLFreeHandle(2, dbc)
+        SQLFreeHandle(1, env)
+        Return output_datatable
+    End Function
+
     Public Shared Function return_odbc_schema_tables(ByVal exis_connection As exisf040, ByVal tabletype As String) As DataTable
         Dim output_datatable As New DataTable
         Try
@@ -157,13 +207,14 @@ Public Class seltevan_odbc
             connection_db.ConnectionTimeout = 999
             connection_db.Open()
 
-            ' tabletype is an ODBC schema collection name such as Tables or Views. Failures are
-            ' swallowed and an empty table is returned.
+            ' tabletype is an ODBC schema collection name such as Tables or Views. Where this
+            ' fails (Mono's System.Data.Odbc has no schema metadata), SQLTables gives the list, or
+            ' an empty table.
             output_datatable = connection_db.GetSchema(tabletype)
 
             connection_db.Close()
         Catch ex As Exception
-
+            output_datatable = return_sqltables(exis_connection, tabletype)
         End Try
         Return output_datatable
     End Function
@@ -206,13 +257,13 @@ Public Class seltevan_odbc
             connection_db.ConnectionTimeout = 999
             connection_db.Open()
 
-            ' tabletype is an ODBC schema collection name. Failures are swallowed and an empty
-            ' table is returned.
+            ' tabletype is an ODBC schema collection name. Where this fails, SQLTables gives the
+            ' list, or an empty table.
             output_datatable = connection_db.GetSchema(tabletype)
 
             connection_db.Close()
         Catch ex As Exception
-
+            output_datatable = return_sqltables(exis_connection, tabletype)
         End Try
         Return output_datatable
     End Function

@@ -1,9 +1,11 @@
+Imports System.Windows.Forms
 Imports DupChecker
 Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>
-''' Jobs 2-9: each source loads through data_table_to_seltevan as the main window's Test does, with
-''' an exisf040 filled as the form fills it; then the loaders' error paths.
+''' Jobs 2-11: each source loads through data_table_to_seltevan as the main window's Test does, with
+''' an exisf040 filled as the form fills it; then the loaders' error paths; Select Table and Enter SQL
+''' as the main window opens them.
 ''' </summary>
 Public Class DataSourceTests
 
@@ -119,6 +121,61 @@ Public Class DataSourceTests
         ' A DSN that does not exist.
         Dim odbc As New exisf040 With {.type = "O"c, .dsn = "no_such_dsn", .user_id = "", .password = "", .sql_text = "", .ODBC_type_selection = "T"c, .table_name = "people"}
         Assert.Equal("ERROR", data_table_to_seltevan.get_data_array(odbc, 0)(0, 0))
+    End Sub
+
+    ''' <summary>The window with this title that the last click opened, and the rows of its grid's table.</summary>
+    Private Shared Function OpenedGrid(ByVal title As String) As String()
+        Dim shown = Application.OpenForms.Cast(Of Form).Last(Function(f) f.Text = title)
+        Dim grid = CType(shown.Controls.Find("DGodbc", True)(0), DataGridView)
+        shown.Close()
+        Dim source = If(TypeOf grid.DataSource Is BindingSource, CType(grid.DataSource, BindingSource).DataSource, grid.DataSource)
+        Return Rows(CType(source, DataTable))
+    End Function
+
+    <Fact>
+    Public Sub SelectTable_OnOdbcDsn_ListsTablesAndViews_StoresTheChosenTable()
+        ClearRegistry()
+        Dim form = StartMainWindow()
+        Try
+            form.RBodbc.Checked = True
+            form.CMBdsn.SelectedItem = "dupcheck_sqlite"
+            Click(form, "GNBselectodbcview")
+            Dim views = Application.OpenForms.OfType(Of SelectTable).Single()
+            Assert.Equal({"people_view"}, views.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value).ToArray())
+            views.Close()
+            Click(form, "GNBselecttable")
+            Dim tables = Application.OpenForms.OfType(Of SelectTable).Single()
+            Assert.Equal({"people"}, tables.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value).ToArray())
+            tables.DataGridView1.Rows(0).Selected = True
+            tables.GNBsavesettings.PerformClick()
+            Assert.Equal("Table: [people]", form.LBtablename.Text)
+            Click(form, "GNBtestodbc")
+            Assert.Equal(5, OpenedGrid("ODBC connection for: dupcheck_sqlite").Length)
+        Finally
+            CloseMainWindow(form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EnterSql_OnOdbcDsn_LoadsRows_ShowsTheDriversError()
+        ClearRegistry()
+        Dim form = StartMainWindow()
+        Try
+            form.RBodbc.Checked = True
+            form.CMBdsn.SelectedItem = "dupcheck_maria"
+            Click(form, "BTselectbefore")
+            Dim sql = Application.OpenForms.OfType(Of EnterSQL).Single()
+            sql.TBsql.Text = "SELECT name FROM people WHERE id IN ('1', '3')"
+            sql.GNBtestodbc.PerformClick()
+            Assert.Equal({"John Smith", "Mary Jones"}, OpenedGrid("Show layout for SQL"))
+            sql.TBsql.Text = "SELECT nothing FROM people"
+            sql.GNBtestodbc.PerformClick()
+            Assert.Contains("Unknown column 'nothing'", OpenedGrid("Show layout for SQL").Single())
+            sql.GNBsavesettings.PerformClick()
+            Assert.Equal("SELECT nothing FROM people", form.vl_connection.sql_text)
+        Finally
+            CloseMainWindow(form)
+        End Try
     End Sub
 
 End Class
