@@ -632,12 +632,13 @@ Public Class AdvancedOptions
 
     ''' <summary>
     ''' The mask "00000" limits input to five digits, so the interval is at most 99999. IsNumeric
-    ''' skips empty or partial text, which leaves the previous interval in place.
+    ''' skips empty or partial text, which leaves the previous interval in place. Mono's Text keeps
+    ''' the prompt characters of the empty places ("5____"), so they are removed first.
     ''' </summary>
     Private Sub TBreportinginterval_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBreportinginterval.TextChanged
         Dim t As MaskedTextBox = sender
-        If IsNumeric(t.Text) Then
-            dupchecer.vl_connection.reporting_interval = CInt(t.Text)
+        If IsNumeric(t.Text.Replace(t.PromptChar, "")) Then
+            dupchecer.vl_connection.reporting_interval = CInt(t.Text.Replace(t.PromptChar, ""))
         End If
     End Sub
 

@@ -168,9 +168,11 @@ Partial Public Class DupChecker
                 For Each rows As DataRow In src.Rows
                     fuzzysearch1.fix_row(rows, vl_columns, vl_connection.trigram, m3global)
                     '' create trigrams; concatenate all fields used to match, space delimited
+                    ' The same columns as the search string below: filter-only and match-only
+                    ' columns are left out.
                     If vl_connection.trigram = True Then
                         trig_searchvalue = ""
-                        For Each ix In lst_deleted_filtered_columns.Where(Function(t) t.match_only = False)
+                        For Each ix In lst_deleted_filtered_columns.Where(Function(t) t.filter_only = False And t.match_only = False)
                             trig_searchvalue += (rows.ItemArray(ix.col_number).ToString)
                         Next
                         ' Apostrophes are stripped before the row text is split into trigrams of

@@ -137,13 +137,14 @@ Public Class FindDuplicates
     End Sub
 
     ''' <summary>
-    ''' Mask "00" allows 0 to 99. Empty or non-numeric text falls back to 2 threads.
+    ''' Mask "00" allows 0 to 99. Empty or non-numeric text falls back to 2 threads. Mono's Text
+    ''' keeps the prompt characters of the empty places, so they are removed first.
     ''' </summary>
     Private Sub TBthreads_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TBthreads.TextChanged
         Dim textbox As MaskedTextBox
         textbox = CType(sender, MaskedTextBox)
-        If IsNumeric(textbox.Text) Then
-            dup_checker.vl_connection.number_of_threads = CInt(textbox.Text)
+        If IsNumeric(textbox.Text.Replace(textbox.PromptChar, "")) Then
+            dup_checker.vl_connection.number_of_threads = CInt(textbox.Text.Replace(textbox.PromptChar, ""))
         Else
             dup_checker.vl_connection.number_of_threads = 2
         End If

@@ -192,12 +192,13 @@ Public Class FindDuplicatesBatch
     ''' <summary>
     ''' No initial_load guard, so the assignment in the constructor writes the value straight back.
     ''' Text that is not numeric, including empty, stores 2. The mask allows at most two digits, 0
-    ''' to 99. A stored 0 is raised to 2 the next time the form opens.
+    ''' to 99. A stored 0 is raised to 2 the next time the form opens. Mono's Text keeps the prompt
+    ''' characters of the empty places, so they are removed first.
     ''' </summary>
     Private Sub TBthreads_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBthreads.TextChanged
         Dim mytextbox As MaskedTextBox = DirectCast(sender, MaskedTextBox)
-        If IsNumeric(mytextbox.Text) Then
-            dup_checker.vl_connection.batch_number_of_threads = CInt(mytextbox.Text)
+        If IsNumeric(mytextbox.Text.Replace(mytextbox.PromptChar, "")) Then
+            dup_checker.vl_connection.batch_number_of_threads = CInt(mytextbox.Text.Replace(mytextbox.PromptChar, ""))
         Else
             dup_checker.vl_connection.batch_number_of_threads = 2
         End If
@@ -292,9 +293,9 @@ Public Class FindDuplicatesBatch
 
             ' The thread count goes into number_of_threads before save_settings, so the saved
             ' settings carry it. Non-numeric text leaves the previous value.
-            If IsNumeric(TBthreads.Text.Trim) = True Then
+            If IsNumeric(TBthreads.Text.Replace(TBthreads.PromptChar, "").Trim) = True Then
                 Try
-                    dup_checker.vl_connection.number_of_threads = CInt(TBthreads.Text.Trim)
+                    dup_checker.vl_connection.number_of_threads = CInt(TBthreads.Text.Replace(TBthreads.PromptChar, "").Trim)
                 Catch ex As Exception
                     dup_checker.vl_connection.number_of_threads = 1
                 End Try

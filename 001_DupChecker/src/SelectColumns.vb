@@ -242,6 +242,9 @@ Public Class SelectColumns
                     previously_filtered_columns.filter_only = True
                     If String.IsNullOrEmpty(previously_filtered_columns.filter_value) Then
                         dupchecer.vl_columns.Remove(previously_filtered_columns)
+                        ' The removed entry takes its changed flag with it: the others carry it,
+                        ' so the next search reloads the rows it filtered out.
+                        dupchecer.vl_columns.ForEach(Sub(c) c.changed = True)
                     End If
                 End If
             Else
@@ -390,6 +393,7 @@ Public Class SelectColumns
                     End If
                 Next
                 dupchecer.vl_columns = list_columns
+                dupchecer.vl_columns.ForEach(Sub(c) c.changed = True)
                 ' Setting Checked from code does not raise Click, so the match-only handler does
                 ' not run. A match-only column cannot remain without its match column.
                 displaycheck.Checked = False

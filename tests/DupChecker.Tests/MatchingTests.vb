@@ -3,7 +3,8 @@ Imports DupChecker
 
 ''' <summary>
 ''' Jobs 12-20 on the main window: manual search (and its phonetic option), the trial limit, the
-''' threshold buttons, the cleaning rules, settings saved and cleared.
+''' threshold buttons, the cleaning rules, settings saved and cleared; Select Columns' filter and
+''' Advanced Options.
 ''' </summary>
 Public Class MatchingTests
 
@@ -166,6 +167,63 @@ Public Class MatchingTests
             Assert.Empty(form.vl_columns)
             Assert.True(String.IsNullOrEmpty(form.vl_connection.file_name))
             Assert.Equal(15, form.vl_connection.trackball_field)
+        Finally
+            CloseMainWindow(form)
+        End Try
+    End Sub
+
+    ''' <summary>Ticks a box of the Select Columns window as a click does: Checked turns, then Click runs.</summary>
+    Private Shared Sub Tick(ByVal columns As SelectColumns, ByVal name As String)
+        Dim box = CType(columns.TLPselect.Controls(name), CheckBox)
+        box.Checked = Not box.Checked
+        columns.CBcolumnchecked(box, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub SelectColumns_FilterColumn_KeepsScoresAndLimitsRows_UntilCleared()
+        ClearRegistry()
+        Dim form = StartMainWindow()
+        Try
+            UsePeople(form, NewFolder())
+            form.vl_columns.Clear()
+            form.vl_connection.trackball_field = 25
+            Dim columns As New SelectColumns(form)
+            columns.Show()
+            Tick(columns, "1:name")
+            Tick(columns, "2:address")
+            columns.TLPselect.Controls("3+city").Text = "Boston*"
+            columns.GNBsavesettings.PerformClick()
+            Dim table = ManualSearch(form, "John Smith", "12 Oak Street")
+            Assert.Equal({"John Smith", "Jon Smyth"}, Names(table))
+            Assert.Equal("0", table.Rows(0)(0).ToString)
+            Assert.Empty(ManualSearch(form, "Mary Jones", "4 Elm Road").Rows)
+
+            columns = New SelectColumns(form)
+            columns.Show()
+            columns.TLPselect.Controls("3+city").Text = ""
+            columns.GNBsavesettings.PerformClick()
+            Assert.Equal({"Mary Jones", "Mary Jonas"}, Names(ManualSearch(form, "Mary Jones", "4 Elm Road")))
+        Finally
+            CloseMainWindow(form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AdvancedOptions_PresetsSetEveryColumn_TypedReportingIntervalIsStored()
+        ClearRegistry()
+        Dim form = StartMainWindow()
+        Try
+            UsePeople(form, NewFolder())
+            Click(form, "GNBadvancedoptions")
+            Dim options = Application.OpenForms.OfType(Of AdvancedOptions).Single()
+            For Each preset In {"GNBname", "GNBgeneral"}
+                form.vl_columns.ForEach(Sub(c) c.remove_synonyms = False)
+                Click(options, preset)
+                Assert.All(form.vl_columns, Sub(c) Assert.True(c.remove_honorific_prefixes AndAlso c.remove_blanks AndAlso c.remove_synonyms AndAlso Not c.remove_consecutive_blanks))
+            Next
+            options.TBreportinginterval.Text = "5"
+            Assert.Equal(5, form.vl_connection.reporting_interval)
+            options.Close()
         Finally
             CloseMainWindow(form)
         End Try
