@@ -635,7 +635,11 @@ Partial Public Class DupChecker
         update_cmb_database_names(vl_connection.database)
     End Sub
 
-    Private Sub CMBdatabasenames_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMBdatabasenames.SelectedIndexChanged
+    ''' <summary>
+    ''' A database picked from the list or typed into the box. TextUpdate is raised by typing
+    ''' only, so the prompts that update_cmb_database_names writes into the box are not stored.
+    ''' </summary>
+    Private Sub CMBdatabasenames_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMBdatabasenames.SelectedIndexChanged, CMBdatabasenames.TextUpdate
         If initial_load = False Then
             vl_connection.database = CMBdatabasenames.Text
         End If

@@ -70,7 +70,8 @@ Partial Public Class DupChecker
     Public vl_displayed_columns As New List(Of columns)
 
     ''' <summary>
-    ''' Nothing until assigned, so it must be set before any member is used.
+    ''' A Structure, so it is never Nothing: every member starts at its default until the saved
+    ''' settings are read.
     ''' </summary>
     Public vl_connection As exisf040
 

@@ -33,7 +33,7 @@ Public Class EnterSQL
 
     End Sub
     Private Sub update_main()
-        ' This dialog always sets type "S", so the preview label shows the SQL Server text.
+        ' This dialog always sets the selection to own SQL ("S"); the source's type stays.
         vl_dupchecker.vl_connection.ODBC_type_selection = "S"c
         vl_dupchecker.vl_connection.sql_text = TBsql.Text.Trim
     End Sub

@@ -33,6 +33,25 @@ Public Class FindDuplicatesBatch
             LBfileselected.Visible = False
         End If
 
+        ' Batch settings still at their default inherit the interactive settings before the
+        ' controls are set from them, so the form shows what the .ini gets. With no delimiter on
+        ' either side, Tab, which the form shows then.
+        If dup_checker.vl_connection.batch_output_to = Nothing Then
+            dup_checker.vl_connection.batch_output_to = dup_checker.vl_connection.output_to
+        End If
+        If dup_checker.vl_connection.batch_number_of_threads = Nothing Then
+            dup_checker.vl_connection.batch_number_of_threads = dup_checker.vl_connection.number_of_threads
+        End If
+        If dup_checker.vl_connection.batch_output_delimiter = Nothing Then
+            dup_checker.vl_connection.batch_output_delimiter = dup_checker.vl_connection.output_delimiter
+        End If
+        If dup_checker.vl_connection.batch_output_delimiter = Nothing Then
+            dup_checker.vl_connection.batch_output_delimiter = ControlChars.Tab
+        End If
+        If dup_checker.vl_connection.batch_output_text_qualifier = Nothing Then
+            dup_checker.vl_connection.batch_output_text_qualifier = dup_checker.vl_connection.output_text_qualifier
+        End If
+
         If dup_checker.vl_connection.batch_output_to = "E" Then
             GBflatfileoptions.Visible = False
             RBflatfile.Checked = False
@@ -78,20 +97,6 @@ Public Class FindDuplicatesBatch
 
         initial_load = False
 
-        ' Once loading is done, batch settings still at their default inherit the interactive
-        ' settings.
-        If dup_checker.vl_connection.batch_output_to = Nothing Then
-            dup_checker.vl_connection.batch_output_to = dup_checker.vl_connection.output_to
-        End If
-        If dup_checker.vl_connection.batch_number_of_threads = Nothing Then
-            dup_checker.vl_connection.batch_number_of_threads = dup_checker.vl_connection.number_of_threads
-        End If
-        If dup_checker.vl_connection.batch_output_delimiter = Nothing Then
-            dup_checker.vl_connection.batch_output_delimiter = dup_checker.vl_connection.output_delimiter
-        End If
-        If dup_checker.vl_connection.batch_output_text_qualifier = Nothing Then
-            dup_checker.vl_connection.batch_output_text_qualifier = dup_checker.vl_connection.output_text_qualifier
-        End If
 
     End Sub
 

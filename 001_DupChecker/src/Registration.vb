@@ -494,7 +494,12 @@ Public Class Registration
     End Sub
     Private Sub BTbegin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
+    ''' <summary>
+    ''' A field check that failed on leaving its box cancels the close; closing the window closes
+    ''' it all the same.
+    ''' </summary>
     Private Sub Registration_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        e.Cancel = False
     End Sub
 
     Private Sub WebBrowser1_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)

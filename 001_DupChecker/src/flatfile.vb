@@ -356,11 +356,11 @@ Public Class flatfile
             If table IsNot Nothing AndAlso table.Rows.Count > 0 Then
                 Dim xmlArray(,) As String
                 ' Bounds are upper indexes, so the grid has one extra row for the names and one
-                ' extra column that stays Nothing.
+                ' column for each of the table's columns.
                 If numberofrows = 0 Then
-                    xmlArray = New String(table.Rows.Count, table.Columns.Count) {}
+                    xmlArray = New String(table.Rows.Count, table.Columns.Count - 1) {}
                 Else
-                    xmlArray = New String(numberofrows, table.Columns.Count) {}
+                    xmlArray = New String(numberofrows, table.Columns.Count - 1) {}
                 End If
                 ' Assigning the function name sets the return value now. The array is a reference,
                 ' so the filling below still reaches the caller.

@@ -343,7 +343,7 @@ Module Module1
         Else
             filesuffix = ".xls"
         End If
-        While System.IO.File.Exists("results\data" & DateTime.Now.ToString("MMddyyyy").Trim & "_" & counter.ToString.Trim & filesuffix)
+        While System.IO.File.Exists(System.IO.Directory.GetCurrentDirectory & "\results\data" & DateTime.Now.ToString("MMddyyyy").Trim & "_" & counter.ToString.Trim & filesuffix)
 
             counter = counter + 1
             If counter > 1000000000 Then

@@ -31,6 +31,10 @@ Public Class DataSourceTests
         IO.File.WriteAllText(file, "<people><person><name>John Smith</name><city>Boston</city></person><person><name>Mary Jones</name><city>Denver</city></person></people>")
         Dim con As New exisf040 With {.type = "X"c, .file_name = file}
         Assert.Equal({"John Smith|Boston", "Mary Jones|Denver"}, Rows(data_table_to_seltevan.get_data(con, 20)))
+        ' The array that Find Duplicates and ZenvaTo64 read: names, then rows, one column a field.
+        Dim arr = data_table_to_seltevan.get_data_array(con, 0)
+        Assert.Equal({2, 1}, {arr.GetUpperBound(0), arr.GetUpperBound(1)})
+        Assert.Equal("Denver", arr(2, 1))
     End Sub
 
     <Fact>

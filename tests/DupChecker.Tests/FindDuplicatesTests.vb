@@ -37,8 +37,12 @@ Public Class FindDuplicatesTests
             Assert.Contains("Group#,Approximation,id,name,address,city", lines)
             Dim found = Groups(lines)
             Assert.Equal(5, found.Count)
-            If found.ContainsKey("John Smith") AndAlso found.ContainsKey("Jon Smyth") Then Assert.Equal(found("John Smith"), found("Jon Smyth"))
-            Assert.DoesNotContain("Peter Brown", found.Keys)
+            ' The trial cuts the sixth row, of whichever group the workers wrote last: two whole
+            ' groups are left, and no group joins names that are not near-duplicates.
+            Dim pairs = {"John Smith|Jon Smyth", "Mary Jonas|Mary Jones", "Catherine Miller|Kathryn Miller"}
+            Dim grouped = found.GroupBy(Function(p) p.Value, Function(p) p.Key).Select(Function(g) String.Join("|", g.OrderBy(Function(n) n))).ToList()
+            Assert.Equal(2, grouped.Where(Function(g) pairs.Contains(g)).Count())
+            Assert.All(grouped, Sub(g) Assert.Contains(pairs, Function(p) ("|" & p & "|").Contains("|" & g & "|")))
             Assert.StartsWith("This is an unregistered product, only first 5of 6 results", lines.Last())
         Finally
             CloseMainWindow(form)

@@ -1,6 +1,10 @@
+Imports System.Windows.Forms
 Imports DupChecker
 
-''' <summary>Job 1: the first start on a clean machine, and ZenvaTo64's start without an .ini.</summary>
+''' <summary>
+''' Job 1: the first start on a clean machine, and ZenvaTo64's start without an .ini; job 21: the
+''' registration window against the licence-server stand-in.
+''' </summary>
 Public Class StartTests
 
     <Fact>
@@ -26,6 +30,42 @@ Public Class StartTests
         Assert.Contains("TRIAL", output)
         Assert.Contains("Error:  please see log file", output)
         Assert.Contains("Completed run on:", File.ReadAllText(Path.Combine(folder, "exisecholog.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub Registration_ConnectIsRefused_StaysTrial_WindowCloses()
+        ClearRegistry()
+        Dim form = StartMainWindow()
+        Dim status = ""
+        Dim closes = 0
+        Dim steps As New Timer With {.Interval = 200}
+        AddHandler steps.Tick, Sub()
+                                   Dim registration = Application.OpenForms.OfType(Of Registration).SingleOrDefault()
+                                   If registration Is Nothing OrElse Application.OpenForms.Cast(Of Form).Last() IsNot registration Then Return
+                                   If status = "" Then
+                                       status = "connecting"
+                                       registration.BeginInvoke(New Action(Sub()
+                                                                               Click(registration, "GNBselectflatfile")
+                                                                               status = registration.ToolStripStatusLabel1.Text
+                                                                           End Sub))
+                                   ElseIf status <> "connecting" Then
+                                       ' Closing the window as a user does; past ten tries it is thrown away.
+                                       closes += 1
+                                       If closes > 10 Then registration.Dispose() Else registration.Close()
+                                   End If
+                               End Sub
+        Try
+            Using answers As New AnswerDialogs(""), running As Timer = steps
+                steps.Start()
+                Click(form, "GNBactivate")
+            End Using
+            Assert.StartsWith("Error", status)
+            Assert.Equal(1, closes)
+            Assert.Equal(0, Global.DupChecker.DupChecker.PGregistrationid)
+            Assert.Contains("TRIAL", form.LBwelcome.Text)
+        Finally
+            CloseMainWindow(form)
+        End Try
     End Sub
 
 End Class

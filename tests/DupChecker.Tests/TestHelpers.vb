@@ -106,3 +106,33 @@ Public Module PeopleFile
     End Sub
 
 End Module
+
+''' <summary>
+''' Answers the program's modal dialogs as a user does while it is in use: the Save As dialog gets
+''' the file name and Save; a message box No where it asks, else OK.
+''' </summary>
+Public Class AnswerDialogs
+    Implements IDisposable
+
+    Private ReadOnly timer As New Timer With {.Interval = 200}
+
+    Public Sub New(ByVal file_name As String)
+        AddHandler timer.Tick, Sub()
+                                   For Each dialog In Application.OpenForms.Cast(Of Form).ToList()
+                                       Dim buttons = dialog.Controls.OfType(Of Button)()
+                                       If dialog.Text = "Save As" Then
+                                           dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file_name
+                                           buttons.First(Function(b) b.Text = "Save").PerformClick()
+                                       ElseIf dialog.GetType().Name = "MessageBoxForm" Then
+                                           If buttons.Any(Function(b) b.Text = "No") Then buttons.First(Function(b) b.Text = "No").PerformClick() Else buttons.First(Function(b) b.Text = "OK").PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+
+End Class
