@@ -568,7 +568,7 @@ Public Class AdvancedOptions
         Dim box As New honorific_prefix
         ' Notepad is started with the list file and not waited for. A later Show click creates a
         ' new instance to read the list.
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", box.honorific_file_name)
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", """" & box.honorific_file_name & """")
     End Sub
 
 
@@ -581,7 +581,7 @@ Public Class AdvancedOptions
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process
         p.StartInfo.FileName = "Notepad.exe"
         Dim box As New custom
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", box.custom_file_name)
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", """" & box.custom_file_name & """")
     End Sub
 
     Private Sub BTlistarticles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBlistarticles.Click
@@ -593,7 +593,7 @@ Public Class AdvancedOptions
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process
         p.StartInfo.FileName = "Notepad.exe"
         Dim box As New articles
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", box.articles_file_name)
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", """" & box.articles_file_name & """")
     End Sub
 
     Private Sub BTname_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBname.Click
@@ -608,7 +608,7 @@ Public Class AdvancedOptions
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process
         p.StartInfo.FileName = "Notepad.exe"
         Dim box As New synonyms
-        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", box.synonym_file_name)
+        Dim myProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("Notepad.exe", """" & box.synonym_file_name & """")
     End Sub
 
     Private Sub BTshowsynonyms_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBshowsynonyms.Click

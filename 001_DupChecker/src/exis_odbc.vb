@@ -149,7 +149,7 @@ Public Class seltevan_odbc
                 output_connection.ConnectionString = output_connection.ConnectionString.Trim & ";SSL=true;sslmode=require;"
             End If
         ElseIf exis_connection.type = "A" Then
-            output_connection = New Odbc.OdbcConnection("Driver={Microsoft Access Driver (*.mdb, *.accdb)};Dbq=" & exis_connection.database.Trim & "; Uid=Admin;Pwd=" & exis_connection.password.Trim & ";")
+            output_connection = New Odbc.OdbcConnection("Driver={Microsoft Access Driver (*.mdb, *.accdb)};DBQ=" & exis_connection.database.Trim & "; Uid=Admin;Pwd=" & exis_connection.password.Trim & ";")
             If exis_connection.ssl Then
                 output_connection.ConnectionString = output_connection.ConnectionString.Trim & ";SSL=true;sslmode=require;"
             End If
@@ -173,11 +173,18 @@ Public Class seltevan_odbc
         Dim value As String
         Dim length As IntPtr
         Dim out_length As Short
+        Dim connection_string As String
+        Try
+            connection_string = get_odbc_connection(exis_connection).ConnectionString
+        Catch ex As Exception
+            ' A page not filled in yet (a server or port still Nothing) gives no connection.
+            Return output_datatable
+        End Try
         SQLAllocEnv(env)
         SQLAllocConnect(env, dbc)
         ' Returns 0 and 1 are success and success with information. The last argument 0 never
         ' prompts.
-        If SQLDriverConnect(dbc, IntPtr.Zero, get_odbc_connection(exis_connection).ConnectionString, SQL_NTS, IntPtr.Zero, 0, out_length, 0) >= 0 Then
+        If SQLDriverConnect(dbc, IntPtr.Zero, connection_string, SQL_NTS, IntPtr.Zero, 0, out_length, 0) >= 0 Then
             SQLAllocStmt(dbc, stmt)
             SQLTables(stmt, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, If(tabletype.ToLower = "views", "VIEW", "TABLE"), SQL_NTS)
             While SQLFetch(stmt) = SQL_SUCCESS

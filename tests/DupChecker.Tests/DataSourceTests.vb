@@ -155,6 +155,37 @@ Public Class DataSourceTests
             Assert.Equal("Table: [people]", form.LBtablename.Text)
             Click(form, "GNBtestodbc")
             Assert.Equal(5, OpenedGrid("ODBC connection for: dupcheck_sqlite").Length)
+            ' A Postgres page not filled in yet: an empty list, and the program goes on.
+            form.RBpostgres.Checked = True
+            Click(form, "GradientNavigationButton2")
+            tables = Application.OpenForms.OfType(Of SelectTable).Single()
+            Assert.Equal(0, tables.DataGridView1.Rows.Count)
+            tables.Close()
+        Finally
+            CloseMainWindow(form)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Access_SelectTable_StoresTheChosenTable_TestShowsItsRows()
+        ClearRegistry()
+        Dim form = StartMainWindow()
+        Try
+            form.RBaccess.Checked = True
+            Using New AnswerDialogs("/var/lib/dupcheck/fruit.mdb")
+                Click(form, "GNBselectaccessdatabase")
+            End Using
+            Click(form, "GradientNavigationButton16")
+            Dim tables = Application.OpenForms.OfType(Of SelectTable).Single()
+            Dim names = tables.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)).ToList()
+            Assert.Contains("Fruit Salad", names)
+            tables.DataGridView1.Rows(names.IndexOf("Fruit")).Selected = True
+            tables.GNBsavesettings.PerformClick()
+            Assert.Equal("Table: [Fruit]", form.LBaccesstablename.Text)
+            Click(form, "GradientNavigationButton15")
+            Dim fruit = OpenedGrid("")
+            Assert.Equal(20, fruit.Length)
+            Assert.StartsWith("Apple|", fruit(0))
         Finally
             CloseMainWindow(form)
         End Try

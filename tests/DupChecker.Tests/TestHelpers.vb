@@ -109,7 +109,8 @@ End Module
 
 ''' <summary>
 ''' Answers the program's modal dialogs as a user does while it is in use: the Save As dialog gets
-''' the file name and Save; a message box No where it asks, else OK.
+''' the file name and Save, an Open dialog the file name and Open; a message box No where it
+''' asks, else OK.
 ''' </summary>
 Public Class AnswerDialogs
     Implements IDisposable
@@ -120,9 +121,9 @@ Public Class AnswerDialogs
         AddHandler timer.Tick, Sub()
                                    For Each dialog In Application.OpenForms.Cast(Of Form).ToList()
                                        Dim buttons = dialog.Controls.OfType(Of Button)()
-                                       If dialog.Text = "Save As" Then
+                                       If dialog.Text = "Save As" OrElse buttons.Any(Function(b) b.Text = "Open") Then
                                            dialog.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file_name
-                                           buttons.First(Function(b) b.Text = "Save").PerformClick()
+                                           buttons.First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
                                        ElseIf dialog.GetType().Name = "MessageBoxForm" Then
                                            If buttons.Any(Function(b) b.Text = "No") Then buttons.First(Function(b) b.Text = "No").PerformClick() Else buttons.First(Function(b) b.Text = "OK").PerformClick()
                                        End If
