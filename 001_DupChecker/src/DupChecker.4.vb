@@ -741,8 +741,12 @@ Partial Public Class DupChecker
 
 
     Private Sub gotoexisecho(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        ' The link's displayed text is the address that Process.Start opens.
-        System.Diagnostics.Process.Start(CType(sender, LinkLabel).Text)
+        ' The link's displayed text is the address that Process.Start opens; on Unix xdg-open opens it.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", CType(sender, LinkLabel).Text)
+        Else
+            System.Diagnostics.Process.Start(CType(sender, LinkLabel).Text)
+        End If
     End Sub
 
 #End Region
