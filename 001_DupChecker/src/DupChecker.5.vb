@@ -34,12 +34,8 @@ Partial Public Class DupChecker
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLacl.LinkClicked
-        ' The label's shown text is what gets opened (by xdg-open on Unix), so it must be a valid link or path.
-        If Environment.OSVersion.Platform = PlatformID.Unix Then
-            Process.Start("xdg-open", CType(sender, LinkLabel).Text)
-        Else
-            Process.Start(CType(sender, LinkLabel).Text)
-        End If
+        ' The label's shown text is what gets opened, so it must be a valid link or path.
+        gotoexisecho(sender, e)
     End Sub
 
     Private Sub GNBplusten_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBplusten.Click
