@@ -161,6 +161,8 @@ Public Class acl
                 TSP.Value = 0
             End If
             TSP.Value = TSP.Value + 10
+            ' This thread pumps no messages while it waits, so the bar is painted here.
+            TSP.ProgressBar.Update()
         End While
 
         TSP.Value = 0
@@ -209,8 +211,9 @@ Public Class acl
             Dim linecount As Integer = 0
 
             While fstream.EndOfStream <> True
-                ' Positions count characters decoded by the StreamReader, not raw bytes.
-                fstream.Read(buffer, 0, start_position)
+                ' Positions count characters decoded by the StreamReader, not raw bytes. A layout
+                ' without columns, or a short last record, ends the reading.
+                If start_position = 0 OrElse fstream.Read(buffer, 0, start_position) < start_position Then Exit While
                 Dim a_string As String = New String(buffer)
                 Dim encoded As String = System.Text.Encoding.ASCII.GetString(System.Text.Encoding.Unicode.GetBytes(buffer))
                 Dim row As New List(Of String)
@@ -309,7 +312,7 @@ Public Class acl
             Dim ending_position As Integer = 0
 
             While fstream.EndOfStream <> True
-                fstream.Read(buffer, 0, start_position)
+                If start_position = 0 OrElse fstream.Read(buffer, 0, start_position) < start_position Then Exit While
 
                 recno = 1
                 dim_number = 0

@@ -431,6 +431,11 @@ Partial Public Class DupChecker
             TLPselect.SuspendLayout()
             TLPselect.RowStyles.Clear()
 
+            ' The controls of the last redraw are disposed, with the header labels' font.
+            For Each old_control As Control In TLPselect.Controls.Cast(Of Control).ToList()
+                If old_control.Font IsNot TLPselect.Font Then old_control.Font.Dispose()
+                old_control.Dispose()
+            Next
             TLPselect.Controls.Clear()
             TLPselect.ColumnCount = 2
             TLPselect.RowCount = vl_columns.Count
@@ -461,6 +466,7 @@ Partial Public Class DupChecker
             ' adding height.
             Me.Height = defaultHeight
             For Each col As columns In vl_columns
+                temp_string = ""
 
                 ' A filter value takes precedence over filter_only and match_only when building
                 ' the summary text.
@@ -476,8 +482,8 @@ Partial Public Class DupChecker
                     End If
                 End If
                 ' Terms are joined with " AND " only after the first one, so the summary has no
-                ' leading separator.
-                If Not String.IsNullOrEmpty(LBselectedcolumns.Text) Then LBselectedcolumns.Text = LBselectedcolumns.Text & " AND "
+                ' leading separator. A filter-only column without a filter value adds no term.
+                If Not String.IsNullOrEmpty(LBselectedcolumns.Text) AndAlso temp_string <> "" Then LBselectedcolumns.Text = LBselectedcolumns.Text & " AND "
                 LBselectedcolumns.Text = LBselectedcolumns.Text & temp_string
 
                 ' Only columns that are not filter_only get a grid row. Their search boxes are
@@ -619,6 +625,8 @@ Partial Public Class DupChecker
 
     Private Sub GBmanualsearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GBmanualsearch.Click
 
+        ' A search still running keeps its results; the click is ignored.
+        If BackgroundWorker1.IsBusy Then Exit Sub
         save_settings()
         Dim searchanywithsearchvalue As Boolean = True
         ' The flag ends True if any non-filter column has an empty search value, or if there are
@@ -638,8 +646,7 @@ Partial Public Class DupChecker
         End If
 
         GBcancel.Visible = True
-        ' Results from an earlier search are cleared before the worker starts. RunWorkerAsync
-        ' throws if the worker is still busy.
+        ' Results from an earlier search are cleared before the worker starts.
         global_res.Clear()
         BackgroundWorker1.RunWorkerAsync()
         Exit Sub

@@ -78,7 +78,7 @@ Partial Public Class DupChecker
             ' Data is reloaded, refiltered and renormalised only when a column setting changed or
             ' nothing is loaded. Otherwise the src from the previous run is reused, with its id
             ' and trigram columns already in place. The flags are cleared first so the next run
-            ' can reuse this table.
+            ' can reuse this table; a cancel in the pre pass or an error sets them again.
             If (vl_columns.Exists(Function(p) p.changed = True)) Or (src.Rows.Count = 0) Then
                 For Each col In vl_columns
                     col.changed = False
@@ -188,6 +188,8 @@ Partial Public Class DupChecker
                         BackgroundWorker1.ReportProgress(counter, "Pre pass: " & counter.ToString & " of " & tot_rows.ToString)
                         If BackgroundWorker1.CancellationPending = True Then
                             BackgroundWorker1.ReportProgress(0, "Operation cancelled")
+                            ' The table is only part normalised, so the next run reloads it.
+                            vl_columns.ForEach(Sub(c) c.changed = True)
                             Exit Sub
                         End If
                     End If
@@ -243,9 +245,9 @@ Partial Public Class DupChecker
                     ' 240 s, which shows as 4 min 0 sec. counter is at least reporting_interval
                     ' here, so it is never zero.
                     remainingseconds = CType(((tot_rows - counter) / counter) * seconds, Integer)
-                    minutes = CType(seconds / 60, Integer)
+                    minutes = CType(seconds \ 60, Integer)
                     seconds = seconds Mod 60
-                    remainingminutes = CType(remainingseconds / 60, Integer)
+                    remainingminutes = CType(remainingseconds \ 60, Integer)
                     remainingseconds = remainingseconds Mod 60
 
                     BackgroundWorker1.ReportProgress(counter, "Records processed: " & counter.ToString & " of " & tot_rows.ToString & " started: " & start_time.ToString & " elapsed: " & minutes.ToString & " min " & seconds.ToString & " sec. Estimated completion in " & remainingminutes.ToString & " min " & remainingseconds.ToString & " sec")
@@ -263,13 +265,15 @@ Partial Public Class DupChecker
             ' list.
             global_res.Add(lst_result)
             seconds = CType(DateDiff(DateInterval.Second, start_time, DateTime.Now()), Integer)
-            minutes = CType(seconds / 60, Integer)
+            minutes = CType(seconds \ 60, Integer)
             seconds = seconds Mod 60
             BackgroundWorker1.ReportProgress(0, "Completed. Total elapsed time: " & minutes.ToString & " min " & seconds.ToString & " sec")
 
         Catch ex As Exception
             ' The exception is caught here, so RunWorkerCompleted still runs and shows whatever
-            ' global_res holds. global_res was cleared at the start of the run.
+            ' global_res holds. global_res was cleared at the start of the run. The table may be
+            ' only part loaded, so the next run reloads it.
+            vl_columns.ForEach(Sub(c) c.changed = True)
             BackgroundWorker1.ReportProgress(0, "Error")
             MessageBox.Show("Error: " & ex.Message)
         End Try

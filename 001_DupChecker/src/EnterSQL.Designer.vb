@@ -104,6 +104,7 @@ Partial Class EnterSQL
         Me.GNBsavesettings.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.GNBsavesettings.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GNBsavesettings.Location = New System.Drawing.Point(182, 515)
+        Me.GNBsavesettings.Enabled = False
         Me.GNBsavesettings.Name = "GNBsavesettings"
         Me.GNBsavesettings.Size = New System.Drawing.Size(165, 26)
         Me.GNBsavesettings.TabIndex = 49

@@ -44,8 +44,9 @@ Public Class FindDuplicates
             Case ";"c
                 RBsemicolon.Checked = True
             Case Else
-                RBtab.Checked = True
+                ' Another stored delimiter shows under Other; none stored yet is a tab.
                 TBother.Text = dup_checker.vl_connection.output_delimiter
+                If dup_checker.vl_connection.output_delimiter = Nothing Then RBtab.Checked = True Else RBother.Checked = True
         End Select
         TBother.Text = dup_checker.vl_connection.output_delimiter
 
@@ -494,6 +495,16 @@ unregistered:
             End If
         Loop Until thread_list.All(Function(t) t.myIasyncresult.IsCompleted)
         For Each tt1 In thread_list
+            ' EndInvoke, whose last argument is the call's result, rethrows a worker's exception,
+            ' which ends the run with its message.
+            Dim end_invoke As Reflection.MethodInfo = tt1.caller.GetType().GetMethod("EndInvoke")
+            Dim end_arguments(end_invoke.GetParameters().Length - 1) As Object
+            end_arguments(end_arguments.Length - 1) = tt1.myIasyncresult
+            Try
+                end_invoke.Invoke(tt1.caller, end_arguments)
+            Catch ex As Reflection.TargetInvocationException
+                Throw ex.InnerException
+            End Try
             tt1.myIasyncresult.AsyncWaitHandle.Close()
             tt1.closedByMe = True
         Next
@@ -549,7 +560,7 @@ unregistered:
                     End SyncLock
                 Next
                 rowtr = rowtr + numberOFThreads
-                records_processed += 1
+                System.Threading.Interlocked.Increment(records_processed)
             End If
 
         Next
@@ -586,7 +597,7 @@ unregistered:
                     trigArray(rowindex) = tr_list.ToArray
                 End If
 
-                records_processed += 1
+                System.Threading.Interlocked.Increment(records_processed)
                 rowtr = rowtr + numberOFThreads
 
             End If
@@ -660,7 +671,7 @@ unregistered:
                             output_list.Add(results)
                         End SyncLock
                     End If
-                    records_processed += 1
+                    System.Threading.Interlocked.Increment(records_processed)
                     If records_processed > srcArr.GetUpperBound(0) Then
                         records_processed = records_processed
                     End If

@@ -269,7 +269,7 @@ Public Class FindDuplicatesBatch
                 If cancel_threads Then
                     Exit For
                 End If
-                records_processed = records_processed + 1
+                System.Threading.Interlocked.Increment(records_processed)
                 If records_processed > src.Rows.Count Then
                     records_processed = records_processed
                 End If
@@ -359,7 +359,8 @@ Public Class FindDuplicatesBatch
                 Dim vl_override_output_file As String = ""
                 If CBoverridefileinbatchmode.Checked Then
                     If String.IsNullOrEmpty(batch_output_filename) = False Then
-                        vl_override_output_file = " -f " & batch_output_filename
+                        ' Quoted, so a folder with spaces stays one argument.
+                        vl_override_output_file = " -f """ & batch_output_filename & """"
                     End If
                 End If
                 ' CD /D also switches drive, so the relative ini name resolves against the batch

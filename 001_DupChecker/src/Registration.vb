@@ -476,7 +476,7 @@ Public Class Registration
     Private Sub Registration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'check the internet connection
         Try
-            Dim pingSender As System.Net.NetworkInformation.Ping = New System.Net.NetworkInformation.Ping()
+            Using pingSender As System.Net.NetworkInformation.Ping = New System.Net.NetworkInformation.Ping()
             'Create a buffer of data to be transmitted.
             Dim hostname As String = "google.com"
             ' VB array bounds are inclusive, so this buffer holds 33 bytes.
@@ -488,6 +488,7 @@ Public Class Registration
             If reply.Status <> Net.NetworkInformation.IPStatus.Success Then
                 MsgBox(String.Format("Network connection could not be established - please ensure you have a valid internet connection before proceeding. Exception: {0}", reply.Status.ToString()))
             End If
+            End Using
         Catch ex As Exception
             MsgBox(String.Format("Network connection could not be established - please ensure you have a valid internet connection before proceeding. Exception: {0}", ex.Message))
         End Try

@@ -301,6 +301,8 @@ Public Class SelectColumns
                 dupchecer.vl_columns.Single(Function(p) p.col_number = selectedcolumn.col_number And p.col_name = selectedcolumn.col_name).match_only = True
 
                 dupchecer.vl_columns.Single(Function(p) p.col_number = selectedcolumn.col_number And p.col_name = selectedcolumn.col_name).number_of_matching_caracters = 9999
+                ' The pattern goes with the box, as when the match box is ticked.
+                dupchecer.vl_columns.Single(Function(p) p.col_number = selectedcolumn.col_number And p.col_name = selectedcolumn.col_name).filter_value = ""
 
                 searchtext.Text = ""
 
@@ -389,6 +391,9 @@ Public Class SelectColumns
                         list_columns.Add(tmp_column)
                     ElseIf Not String.IsNullOrEmpty(tmp_column.filter_value) Then
                         tmp_column.filter_only = True
+                        ' A filter-only entry is no longer match-only.
+                        tmp_column.match_only = False
+                        tmp_column.number_of_matching_caracters = 0
                         list_columns.Add(tmp_column)
                     End If
                 Next

@@ -96,11 +96,11 @@ Public Class SelectTable
                 For Each r As DataGridViewRow In DataGridView1.Rows
                     ' With a blank schema the match uses the qualified table alone. Otherwise,
                     ' with qualifiers "[" and "]", the values db, dbo and Orders give
-                    ' "db.dbo.[Orders]".
+                    ' "dbo.[Orders]", the name set_table_name_logic stores.
                     If String.IsNullOrEmpty(r.Cells(1).Value.ToString) Then
                         db_schema_table = checker.vl_connection.table_qualifier_left & r.Cells(2).Value.ToString & checker.vl_connection.table_qualifier_right
                     Else
-                        db_schema_table = r.Cells(0).Value.ToString & "." & r.Cells(1).Value.ToString & "." & checker.vl_connection.table_qualifier_left & r.Cells(2).Value.ToString & checker.vl_connection.table_qualifier_right
+                        db_schema_table = r.Cells(1).Value.ToString & "." & checker.vl_connection.table_qualifier_left & r.Cells(2).Value.ToString & checker.vl_connection.table_qualifier_right
                     End If
                     If db_schema_table = checker.vl_connection.table_name Then
                         If checker.vl_connection.ODBC_type_selection = "T"c Then

@@ -110,15 +110,17 @@ Public Class data_table_to_seltevan
                 TSP.Value = 0
             End If
             TSP.Value = TSP.Value + 10
+            ' This thread pumps no messages while it waits, so the bar is painted here.
+            TSP.ProgressBar.Update()
         End While
 
         TSP.Value = 0
         Try
 
-            ' Exceptions from get_data are swallowed, leaving dt as the caller passed it.
+            ' An exception from get_data comes back as an ERROR table, as the loaders report theirs.
             dt = dd.EndInvoke(ar)
         Catch ex As Exception
-
+            dt = acl.return_error_table(ex.Message)
         End Try
 
         ar.AsyncWaitHandle.Close()
@@ -146,6 +148,7 @@ Public Class data_table_to_seltevan
             End If
 
             TSP.Value = TSP.Value + 10
+            TSP.ProgressBar.Update()
 
         End While
 
@@ -175,6 +178,7 @@ Public Class data_table_to_seltevan
             End If
 
             TSP.Value = TSP.Value + 10
+            TSP.ProgressBar.Update()
 
         End While
 
@@ -233,19 +237,19 @@ Public Class data_table_to_seltevan
 
         ' Any failure, including a Nothing argument, returns Nothing.
         Try
-            Dim binary_string() As Byte = System.Text.Encoding.UTF8.GetBytes(instr)
-
             instr = TrimALL(instr.Trim, True)
+
+            Dim binary_string() As Byte = System.Text.Encoding.UTF8.GetBytes(instr)
             Dim buffer() As Byte
 
             Dim return_data As New System.IO.MemoryStream
             Dim gzipstream As IO.Compression.GZipStream = New IO.Compression.GZipStream(return_data, IO.Compression.CompressionMode.Compress, False)
             gzipstream.Write(binary_string, 0, binary_string.Length)
-            ' Closing writes the final compressed block and footer before the buffer is read; it
-            ' also closes return_data, whose GetBuffer still works afterwards.
+            ' Closing writes the final compressed block and footer before the bytes are read; it
+            ' also closes return_data, whose ToArray still works afterwards.
             gzipstream.Close()
 
-            buffer = return_data.GetBuffer
+            buffer = return_data.ToArray
             Return buffer
 
         Catch ex As Exception

@@ -45,6 +45,7 @@ Public Class seltevan_odbc
                     End If
                 End If
             End While
+            SQLFreeHandle(1, i)
             Call Console.WriteLine()
         End If
     End Sub
@@ -78,6 +79,8 @@ Public Class seltevan_odbc
                     End If
                 End If
             End While
+            ' Handle type 1 is the environment.
+            SQLFreeHandle(1, i)
         End If
 
         Return DSN_LIST
@@ -208,8 +211,9 @@ Public Class seltevan_odbc
 
     Public Shared Function return_odbc_schema_tables(ByVal exis_connection As exisf040, ByVal tabletype As String) As DataTable
         Dim output_datatable As New DataTable
+        Dim connection_db As Odbc.OdbcConnection = Nothing
         Try
-            Dim connection_db As Odbc.OdbcConnection = get_odbc_connection(exis_connection)
+            connection_db = get_odbc_connection(exis_connection)
             ' The connect limit is 999 seconds.
             connection_db.ConnectionTimeout = 999
             connection_db.Open()
@@ -221,6 +225,7 @@ Public Class seltevan_odbc
 
             connection_db.Close()
         Catch ex As Exception
+            If connection_db IsNot Nothing Then connection_db.Close()
             output_datatable = return_sqltables(exis_connection, tabletype)
         End Try
         Return output_datatable
@@ -251,6 +256,7 @@ Public Class seltevan_odbc
             db_connection.Close()
             db_connection = Nothing
         Catch ex As Exception
+            If db_connection IsNot Nothing Then db_connection.Close()
             db_connection = Nothing
         End Try
         ' On any failure, an empty table is returned.
@@ -259,8 +265,9 @@ Public Class seltevan_odbc
 
     Public Shared Function return_access_schema_tables(ByVal exis_connection As exisf040, ByVal tabletype As String) As DataTable
         Dim output_datatable As New DataTable
+        Dim connection_db As Odbc.OdbcConnection = Nothing
         Try
-            Dim connection_db As Odbc.OdbcConnection = get_odbc_connection(exis_connection)
+            connection_db = get_odbc_connection(exis_connection)
             connection_db.ConnectionTimeout = 999
             connection_db.Open()
 
@@ -270,6 +277,7 @@ Public Class seltevan_odbc
 
             connection_db.Close()
         Catch ex As Exception
+            If connection_db IsNot Nothing Then connection_db.Close()
             output_datatable = return_sqltables(exis_connection, tabletype)
         End Try
         Return output_datatable
@@ -316,7 +324,8 @@ Public Class seltevan_odbc
 
                     Dim reader As SqlClient.SqlDataReader = ss_command.ExecuteReader
                     Dim my_schema As New DataTable
-                    my_schema = reader.GetSchemaTable
+                    ' A statement without a result set, such as an update, has no schema table.
+                    my_schema = If(reader.GetSchemaTable, my_schema)
 
                     Dim tmp As String
                     Dim original_name As String
@@ -369,6 +378,8 @@ Public Class seltevan_odbc
 
 
         Catch ex As Exception
+            ' Closing the connection also ends its transaction and reader.
+            If db_connection IsNot Nothing Then db_connection.Close()
             ' Errors are returned rather than thrown: a table named ERROR with one ERROR column
             ' that holds the message.
             Dim er_dt As New DataTable("ERROR")
@@ -456,7 +467,8 @@ Public Class seltevan_odbc
                 Dim x As Integer = 1
 
                 Dim my_schema As New DataTable
-                my_schema = reader.GetSchemaTable
+                ' A statement without a result set, such as an update, has no schema table.
+                my_schema = If(reader.GetSchemaTable, my_schema)
 
                 Dim tmp As String
                 Dim original_name As String
@@ -499,7 +511,7 @@ Public Class seltevan_odbc
 
 
         Catch ex As Exception
-
+            If odbc_connection IsNot Nothing Then odbc_connection.Close()
 
             Dim er_dt As New DataTable("ERROR")
             er_dt.Columns.Add("ERROR")
@@ -573,7 +585,8 @@ Public Class seltevan_odbc
 
                     Dim reader As SqlClient.SqlDataReader = ss_command.ExecuteReader
                     Dim my_schema As New DataTable
-                    my_schema = reader.GetSchemaTable
+                    ' A statement without a result set, such as an update, has no schema table.
+                    my_schema = If(reader.GetSchemaTable, my_schema)
 
                     Dim tmp As String
 
@@ -623,6 +636,7 @@ Public Class seltevan_odbc
             End If
 
         Catch ex As Exception
+            If db_connection IsNot Nothing Then db_connection.Close()
             ' Errors come back as a one-row array holding ERROR and then the message.
             ReDim output_array(0, 1)
             output_array(0, 0) = "ERROR"
@@ -686,7 +700,8 @@ Public Class seltevan_odbc
 
 
                 Dim my_schema As New DataTable
-                my_schema = reader.GetSchemaTable
+                ' A statement without a result set, such as an update, has no schema table.
+                my_schema = If(reader.GetSchemaTable, my_schema)
 
                 Dim tmp As String
 
@@ -731,13 +746,15 @@ Public Class seltevan_odbc
 
 
         Catch ex As Exception
+            If odbc_connection IsNot Nothing Then odbc_connection.Close()
             ReDim output_array(0, 1)
             output_array(0, 0) = "ERROR"
             output_array(0, 1) = ex.Message
             Return output_array
         End Try
 
-        If output_array.GetUpperBound(1) = 0 Then
+        ' Nothing run, or a statement that returns no columns, is reported as SUCCESS!.
+        If output_array Is Nothing OrElse output_array.GetUpperBound(1) < 0 Then
 
             ReDim output_array(0, 0)
             output_array(0, 0) = "SUCCESS!"
@@ -782,6 +799,8 @@ Public Class seltevan_odbc
                 TSP.Value = 0
             End If
             TSP.Value = TSP.Value + 10
+            ' This thread pumps no messages while it waits, so the bar is painted here.
+            TSP.ProgressBar.Update()
         End While
         TSP.Value = 0
         ' EndInvoke returns the table produced on the worker. The wait handle is then closed to
@@ -792,16 +811,19 @@ Public Class seltevan_odbc
 
     Public Shared Function return_sql_server_database_names(ByVal exis_connection As exisf040) As DataTable
         Dim output_dt As New DataTable("names")
+        Dim ss_conn As SqlConnection = Nothing
 
         Try
-            Dim ss_conn As SqlConnection = get_ss_connection(exis_connection, True)
+            ss_conn = get_ss_connection(exis_connection, True)
             ss_conn.Open()
             ' Database ids 1 to 4 are the system databases master, tempdb, model and msdb, so only
             ' user databases are listed.
             Dim ss_adapter As New SqlDataAdapter("SELECT [name] FROM sys.databases where database_id > 4", ss_conn)
             ss_adapter.Fill(output_dt)
+            ss_conn.Close()
             Return output_dt
         Catch ex As Exception
+            If ss_conn IsNot Nothing Then ss_conn.Close()
             MsgBox(ex.Message)
             ' On failure the list holds a single row telling the user to check the server name. It
             ' uses the same name column that a successful query returns.

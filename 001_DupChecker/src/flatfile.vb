@@ -44,10 +44,12 @@ Public Class flatfile
                     If startNumberofFieldsOK <= numberofFields Then
                         'continue
                     Else
+                        r.Close()
                         Return False
                     End If
                 Else
                     If numberofFields <> startNumberofFieldsOK Then
+                        r.Close()
                         Return False
                     End If
                 End If
@@ -78,7 +80,8 @@ Public Class flatfile
                 data = r.ReadLine
                 currentline += 1
                 If currentline >= introwcount Then
-                    If Not String.IsNullOrEmpty(CType(textqualifier, String)) Then
+                    ' A NUL or space qualifier is no qualifier, as in filecheck_ok.
+                    If textqualifier <> ChrW(0) AndAlso textqualifier <> " " Then
                         arrayOfDelimitedFields = util.mySplit(data, delimiter, CType(textqualifier, String), True)
                     Else
                         arrayOfDelimitedFields = Split(data, delimiter)
@@ -151,8 +154,8 @@ Public Class flatfile
                         End If
                         ' records = 0 means no limit. The count includes the header line, so with
                         ' titles and records = 100 reading stops after the 101st accepted line,
-                        ' leaving at most 100 data rows.
-                        If Not records = 0 And firstLineOfData > records Then
+                        ' and without titles after the 100th: at most 100 data rows.
+                        If Not records = 0 And firstLineOfData - If(hdrhastitles, 1, 0) >= records Then
                             Exit While
                         End If
 
@@ -172,6 +175,7 @@ Public Class flatfile
             filedata.Clear()
             filedata = Nothing
         Catch ex As Exception
+            r.Close()
             ' On any exception a single row is returned with "ERROR" in column 0 and the message
             ' in column 1. The third column stays Nothing.
             Dim outerror(0, 2) As String
@@ -217,7 +221,7 @@ Public Class flatfile
                 data = r.ReadLine
                 currentline += 1
                 If currentline >= introwcount Then
-                    If Not String.IsNullOrEmpty(CType(textqualifier, String)) Then
+                    If textqualifier <> ChrW(0) AndAlso textqualifier <> " " Then
                         arrayOfDelimitedFields = util.mySplit(data, delimiter, CType(textqualifier, String), True)
                     Else
                         arrayOfDelimitedFields = Split(data, delimiter)
@@ -269,7 +273,7 @@ Public Class flatfile
                             End If
 
                         End If
-                        If Not records = 0 And firstLineOfData > records Then
+                        If Not records = 0 And firstLineOfData - If(hdrhastitles, 1, 0) >= records Then
                             Exit While
                         End If
 
@@ -284,6 +288,7 @@ Public Class flatfile
             End While
             r.Close()
         Catch ex As Exception
+            r.Close()
             ' A failure returns a one-column table named "ERROR" with the message as its only row,
             ' discarding rows already loaded.
             Dim errordt As New DataTable("ERROR")
@@ -378,7 +383,7 @@ Public Class flatfile
                     rowCount += 1
                     ' When the table has fewer rows than numberofrows, the trailing grid rows stay
                     ' Nothing.
-                    If numberofrows > 0 AndAlso rowCount >= numberofrows Then Exit For
+                    If numberofrows > 0 AndAlso rowCount > numberofrows Then Exit For
                 Next
                 table = Nothing
             Else
@@ -447,8 +452,9 @@ Public Class flatfile
 
             If numberofrows <> 0 Then
                 ' Only column names and types are copied, so constraints and the source table name
-                ' are not carried over.
+                ' are not carried over. rowCount counts the copied rows from here.
                 Dim datatable_to_output As New DataTable
+                rowCount = 0
                 For Each col As DataColumn In table.Columns
                     Dim newcol As New DataColumn
                     newcol.ColumnName = col.ColumnName
@@ -458,7 +464,7 @@ Public Class flatfile
                 For Each row As DataRow In table.Rows
                     datatable_to_output.ImportRow(row)
                     rowCount += 1
-                    If rowCount > numberofrows Then Exit For
+                    If rowCount >= numberofrows Then Exit For
                 Next
                 Return datatable_to_output
             Else

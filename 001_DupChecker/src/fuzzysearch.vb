@@ -228,8 +228,9 @@ Public Class fuzzysearch
                 ld = 1 - 1
             Else
                 ' computeld seeds its table one higher, so for two non-empty strings it returns
-                ' the edit distance plus one; the -1 removes that.
-                ld = computeld(ddtValue2.ToString, ddtValue1.ToString) - 1
+                ' the edit distance plus one; the -1 removes that. With one side empty it returns
+                ' the other's length, which is the distance.
+                ld = computeld(ddtValue2.ToString, ddtValue1.ToString) - If(ddtValue1.ToString.Trim.Length = 0 Or ddtValue2.ToString.Trim.Length = 0, 0, 1)
             End If
 
             textdistance = 0

@@ -55,7 +55,8 @@ Public Class registry
         Dim mysplit() As String = Split(software, "\")
         Dim mysubkey As String = ""
         Dim i As Integer
-        Dim registry_key As Microsoft.Win32.RegistryKey
+        ' The first segment is created under HKEY_CURRENT_USER itself.
+        Dim registry_key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
         Dim registry_key_loop As Microsoft.Win32.RegistryKey
 
 
@@ -79,6 +80,8 @@ Public Class registry
                     registry_key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(mysubkey, True)
 
                 Else
+                    ' The key of the previous pass is closed before the next one takes its place.
+                    registry_key.Close()
                     registry_key = registry_key_loop
                 End If
 

@@ -24,13 +24,14 @@ Public Class util
     Public Shared Function get_my_path(ByVal infilename As String) As String
         Dim output_path As String = IO.Path.GetFullPath(".")
 
-        ' Strips "\Debug", "\Release" and "\bin", so "C:\app\bin\Debug" becomes "C:\app".
-        ' infilename is appended with no separator, so it should start with "\".
-        output_path = Replace(IO.Path.GetDirectoryName(Windows.Forms.Application.ExecutablePath), "\Debug", "")
+        ' Strips the whole folders "\Debug", "\Release" and "\bin", so "C:\app\bin\Debug" becomes
+        ' "C:\app" while "C:\binaries" stays. infilename is appended with no separator, so it
+        ' should start with "\".
+        output_path = Regex.Replace(IO.Path.GetDirectoryName(Windows.Forms.Application.ExecutablePath), "\\Debug(?=\\|$)", "")
 
-        output_path = Replace(output_path, "\Release", "")
+        output_path = Regex.Replace(output_path, "\\Release(?=\\|$)", "")
+        output_path = Regex.Replace(output_path, "\\bin(?=\\|$)", "")
 
-        output_path = Replace(output_path, "\bin", "")
 
         If Not String.IsNullOrEmpty(infilename) Then
             output_path = output_path & infilename

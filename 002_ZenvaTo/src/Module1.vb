@@ -123,7 +123,7 @@ Module Module1
             ' The ini file has three lines, each one XML-serialized object: the connection
             ' settings, the column list, then the displayed columns. Without -i the path is empty,
             ' the constructor throws, and the run ends in the catch below.
-            Dim objread As New StreamReader(paramfile)
+            Using objread As New StreamReader(paramfile)
             Dim astring As String = objread.ReadLine
             If Not String.IsNullOrEmpty(astring) Then
                 Console.WriteLine(astring)
@@ -160,6 +160,7 @@ Module Module1
                 Exit Try
             End If
             objread.Close()
+            End Using
             ' In VB, comparing a String to Nothing is also true for an empty string, and comparing
             ' an Integer to Nothing is true for 0. So empty or zero batch settings take the
             ' interactive ones.
@@ -331,11 +332,12 @@ Module Module1
     ''' <summary>
     ''' Returns the first name results\dataMMddyyyy_N, with N counting from 0, that does not exist
     ''' yet; for example data&lt;date&gt;_2.txt when _0 and _1 exist. "F" gives .txt and any other
-    ''' type gives .xls. The results folder is not created here.
+    ''' type gives .xls. The results folder is created when it is missing.
     ''' </summary>
     Private Function get_next_file_name(ByVal filetype As Char) As String
 
         Dim counter As Integer = 0
+        System.IO.Directory.CreateDirectory(System.IO.Directory.GetCurrentDirectory & "\results")
         logfile.WriteLine("Searching for available file name in: " & System.IO.Directory.GetCurrentDirectory())
         Dim filesuffix As String
         If filetype = "F" Then
@@ -384,7 +386,7 @@ Module Module1
             Dim histseconds As Integer
             Dim histminutes As Integer
             ' Counts live workers for the progress line only.
-            Dim thread_num_tot As Integer = vl_connection.number_of_threads()
+            Dim thread_num_tot As Integer = vl_connection.batch_number_of_threads()
             Dim still_active As Boolean = False
             Dim tH1 As Integer = 1
             Dim trigram_rec As New DataTable
@@ -529,15 +531,15 @@ Module Module1
             records_processed = 0
             ' Rows are dealt round-robin: with N threads, thread i handles rows i, i+N, i+2N and
             ' so on. With 4 threads, thread 2 takes rows 2, 6 and 10. Each worker still walks
-            ' every row and acts only on its next due row. With number_of_threads at 0 no worker
-            ' starts, and the wait loop below ends at once with no results.
-            For i As Integer = 1 To vl_connection.number_of_threads
+            ' every row and acts only on its next due row. N is the batch thread count, which Main
+            ' sets to 8 when the .ini gives none.
+            For i As Integer = 1 To vl_connection.batch_number_of_threads
                 Dim m3ob As New Metaphone3
                 m3ob.SetEncodeVowels(False)
                 ' Each thread gets its own Metaphone3, set up the same way as m3global.
                 m3ob.SetEncodeExact(True)
                 Dim deleg As New process_first_pass_delegate(AddressOf process_first_pass)
-                Dim thearesult As IAsyncResult = deleg.BeginInvoke(srcArray, trigArray, i, vl_connection.number_of_threads, vl_columns_output, m3ob, Nothing, Nothing)
+                Dim thearesult As IAsyncResult = deleg.BeginInvoke(srcArray, trigArray, i, vl_connection.batch_number_of_threads, vl_columns_output, m3ob, Nothing, Nothing)
                 tH1 = tH1 + trigram_thread_num_start + 1
 
                 Dim hmt As New mythreads
@@ -560,6 +562,8 @@ Module Module1
                         still_active = False
                     End If
                     If tt1.myIasyncresult.IsCompleted And tt1.closedByMe = False Then
+                        ' EndInvoke rethrows a worker's exception, which ends the run.
+                        CType(tt1.caller, process_first_pass_delegate).EndInvoke(srcArray, trigArray, tt1.myIasyncresult)
                         Try
                             ' closedByMe makes sure each wait handle is closed, and thread_num_tot
                             ' lowered, only once per call, even though the loop revisits finished
@@ -625,15 +629,15 @@ Module Module1
                     Exit For
                 End If
             Next
-            thread_num_tot = vl_connection.number_of_threads
+            thread_num_tot = vl_connection.batch_number_of_threads
             still_active = False
             starttime = Date.Now()
             records_processed = 0
             countrows = 0
 
-            For i As Integer = 1 To vl_connection.number_of_threads
+            For i As Integer = 1 To vl_connection.batch_number_of_threads
                 Dim deleg As New process_second_pass_delegate(AddressOf process_second_pass)
-                Dim thearesult As IAsyncResult = deleg.BeginInvoke(trigram_rec, maxtrigrams, trigArray, srcArray, i, vl_connection.number_of_threads, Nothing, Nothing)
+                Dim thearesult As IAsyncResult = deleg.BeginInvoke(trigram_rec, maxtrigrams, trigArray, srcArray, i, vl_connection.batch_number_of_threads, Nothing, Nothing)
                 tH1 = tH1 + trigram_thread_num_start + 1
 
                 Dim hmt As New mythreads
@@ -654,6 +658,7 @@ Module Module1
                         still_active = False
                     End If
                     If tt1.myIasyncresult.IsCompleted AndAlso tt1.closedByMe = False Then
+                        CType(tt1.caller, process_second_pass_delegate).EndInvoke(trigram_rec, maxtrigrams, tt1.myIasyncresult)
                         Try
                             tt1.myIasyncresult.AsyncWaitHandle.Close()
                             tt1.closedByMe = True
@@ -679,16 +684,16 @@ Module Module1
             thread_num = 0
 
             still_active = False
-            thread_num_tot = vl_connection.number_of_threads
+            thread_num_tot = vl_connection.batch_number_of_threads
             countrows = 0
             Dim updatetimings As Integer = 10
             starttime = Date.Now()
             records_processed = 0
 
-            For i As Integer = 1 To vl_connection.number_of_threads
+            For i As Integer = 1 To vl_connection.batch_number_of_threads
 
                 Dim deleg As New process_chunk_handler(AddressOf process_chunk)
-                Dim thearesult As IAsyncResult = deleg.BeginInvoke(srcArray, vl_columns_output, i, vl_connection.number_of_threads, trigArray, trigram_rec, maxtrigrams, vl_connection.trigram, Nothing, Nothing)
+                Dim thearesult As IAsyncResult = deleg.BeginInvoke(srcArray, vl_columns_output, i, vl_connection.batch_number_of_threads, trigArray, trigram_rec, maxtrigrams, vl_connection.trigram, Nothing, Nothing)
                 tH1 = tH1 + trigram_thread_num_start + 1
 
                 Dim hmt As New mythreads
@@ -709,6 +714,7 @@ Module Module1
                         still_active = False
                     End If
                     If tt1.myIasyncresult.IsCompleted AndAlso tt1.closedByMe = False Then
+                        CType(tt1.caller, process_chunk_handler).EndInvoke(tt1.myIasyncresult)
                         Try
                             tt1.myIasyncresult.AsyncWaitHandle.Close()
                             tt1.closedByMe = True
@@ -1064,7 +1070,7 @@ unregistered:
                             Output_list.Add(rowout)
                         End SyncLock
                     End If
-                    records_processed += 1
+                    System.Threading.Interlocked.Increment(records_processed)
                     If records_processed > srcArr.GetUpperBound(0) Then
                         records_processed = records_processed
                     End If
@@ -1121,7 +1127,7 @@ unregistered:
                     End SyncLock
                 Next
                 thread_num = thread_num + numberOFThreads
-                records_processed = records_processed + 1
+                System.Threading.Interlocked.Increment(records_processed)
             End If
 
         Next
@@ -1163,7 +1169,7 @@ unregistered:
 
                 End If
 
-                records_processed += 1
+                System.Threading.Interlocked.Increment(records_processed)
 
                 thread_num = thread_num + numberOFThreads
             End If
@@ -1244,7 +1250,7 @@ unregistered:
     End Sub
     ''' <summary>
     ''' Text mode joins with batch_output_delimiter and wraps a value in the text qualifier when
-    ''' that delimiter occurs in it after its first character. Excel mode joins with
+    ''' that delimiter occurs anywhere in it. Excel mode joins with
     ''' "&lt;SEP!&gt;", so a value containing that text splits into extra cells. An empty
     ''' accumulator returns the value alone, without a leading delimiter.
     ''' </summary>
@@ -1252,7 +1258,7 @@ unregistered:
         Dim tstring As String = inresval
         If vl_connection.batch_output_to = "F" Then
 
-            If (Not DBNull.Value.Equals(thisresval) AndAlso Not thisresval Is Nothing AndAlso thisresval.IndexOf(vl_connection.batch_output_delimiter) > 0) Then
+            If (Not DBNull.Value.Equals(thisresval) AndAlso Not thisresval Is Nothing AndAlso thisresval.IndexOf(vl_connection.batch_output_delimiter) >= 0) Then
                 thisresval = vl_connection.batch_output_text_qualifier & thisresval & vl_connection.batch_output_text_qualifier
             End If
             If String.IsNullOrEmpty(tstring) Then

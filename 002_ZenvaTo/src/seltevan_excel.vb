@@ -50,6 +50,8 @@ Public Class seltevan_excel
                 TSP.Value = 0
             End If
             TSP.Value = TSP.Value + 10
+            ' This thread pumps no messages while it waits, so the bar is painted here.
+            TSP.ProgressBar.Update()
         End While
         TSP.Value = 0
     End Sub
@@ -68,7 +70,7 @@ Public Class seltevan_excel
         Dim fileToCheck As String = Nothing
         fileToCheck = excelFilename
 
-        Select Case Path.GetExtension(fileToCheck)
+        Select Case Path.GetExtension(fileToCheck).ToLower
 
 
             Case ".xls" 'Excel 97-03
@@ -98,6 +100,7 @@ Public Class seltevan_excel
     ''' any failure.
     ''' </summary>
     Public Shared Function return_excel_workbooks(excel_filename As String) As List(Of String)
+        Dim ExcelReader As Excel.Application = Nothing
         Try
 
 
@@ -105,7 +108,7 @@ Public Class seltevan_excel
 
             'Open Excel
 
-            Dim ExcelReader As New Excel.Application
+            ExcelReader = New Excel.Application
             ExcelReader.ScreenUpdating = False
             Dim WorkBook As Excel.Workbook
 
@@ -131,6 +134,8 @@ Public Class seltevan_excel
             releaseObject(ExcelReader)
             Return my_workbooks
         Catch ex As Exception
+            ' Excel started before the failure is quit, with the workbook it opened.
+            If ExcelReader IsNot Nothing Then ExcelReader.Quit() : releaseObject(ExcelReader)
             Return Nothing
         End Try
 
@@ -142,9 +147,10 @@ Public Class seltevan_excel
     ''' </summary>
     Public Shared Function return_excel_columns(excel_filename As String, workbook As String) As String
         workbook = workbook.Trim()
+        Dim ExcelReader As Excel.ApplicationClass = Nothing
         Try
 
-            Dim ExcelReader As New Excel.ApplicationClass
+            ExcelReader = New Excel.ApplicationClass
             ExcelReader.ScreenUpdating = False
             Dim xlWorkbook As Excel.Workbook
 
@@ -164,6 +170,7 @@ Public Class seltevan_excel
             releaseObject(ExcelReader)
             Return my_range
         Catch ex As Exception
+            If ExcelReader IsNot Nothing Then ExcelReader.Quit() : releaseObject(ExcelReader)
             Return ""
         End Try
     End Function
@@ -202,9 +209,10 @@ Public Class seltevan_excel
         End If
 
 
+        Dim xlApp As Excel.ApplicationClass = Nothing
         Try
             Dim xlWorkbook As Excel.Workbook
-            Dim xlApp As New Excel.ApplicationClass
+            xlApp = New Excel.ApplicationClass
             Dim xlAppCellSearch As Excel.Range
 
             xlApp.ScreenUpdating = False
@@ -227,6 +235,8 @@ Public Class seltevan_excel
                                 Missing.Value)
             Dim pos = DirectCast(xlWorkbook.Worksheets(workbook), Excel.Worksheet)
             Dim EffectiveMaxRows As Integer = pos.UsedRange.Rows.Count
+            ' With a row limit only the rows it takes are read, titles included.
+            If CInt(number_of_rows) <> 0 AndAlso EffectiveMaxRows > CInt(number_of_rows) + If(hdrhastitles, 1, 0) Then EffectiveMaxRows = CInt(number_of_rows) + If(hdrhastitles, 1, 0)
 
 
             ' Rows are fetched in blocks so each Value array stays bounded. Example: 450,000 used
@@ -300,8 +310,8 @@ Public Class seltevan_excel
                                 For col = 1 To myDataArray.GetUpperBound(1)
                                     acode(col - 1) = myDataArray(row, col)
                                 Next
-                                For Each col In acode
-                                    If Not String.IsNullOrEmpty(col) Then col = col.Trim()
+                                For c = 0 To acode.GetUpperBound(0)
+                                    If Not String.IsNullOrEmpty(acode(c)) Then acode(c) = acode(c).Trim()
                                 Next
                                 ' Rows are added only when their width matches the columns already
                                 ' created.
@@ -341,6 +351,7 @@ Public Class seltevan_excel
             Return mytable
 
         Catch ex As Exception
+            If xlApp IsNot Nothing Then xlApp.Quit() : releaseObject(xlApp)
             Dim mytable1 = New DataTable()
             mytable1.TableName = "ERROR"
             Dim newcolumn = New DataColumn
@@ -369,9 +380,10 @@ Public Class seltevan_excel
             x_start = r(0)
             y_start = r(1)
         End If
+        Dim xlApp As Excel.ApplicationClass = Nothing
         Try
 
-            Dim xlApp As New Excel.ApplicationClass
+            xlApp = New Excel.ApplicationClass
             Dim xlWorkbook As Excel.Workbook
             Dim xlAppCellSearch As Excel.Range
             xlApp.ScreenUpdating = False
@@ -396,6 +408,8 @@ Public Class seltevan_excel
                     Missing.Value, _
                     Missing.Value)
             Dim EffectiveMaxRows As Integer = DirectCast(xlWorkbook.Worksheets(workbook), Excel.Worksheet).UsedRange.Rows.Count
+            ' With a row limit only the rows it takes are read, titles included.
+            If CInt(number_of_rows) <> 0 AndAlso EffectiveMaxRows > CInt(number_of_rows) + hdrhastitles_decval Then EffectiveMaxRows = CInt(number_of_rows) + hdrhastitles_decval
             ' The array starts one column wide. ReDim Preserve can only resize the last dimension,
             ' which is why columns are the second index.
             Dim mydata_array(EffectiveMaxRows - hdrhastitles_decval, 0) As String
@@ -476,6 +490,7 @@ Public Class seltevan_excel
             releaseObject(xlApp)
             Return mydata_array
         Catch ex As Exception
+            If xlApp IsNot Nothing Then xlApp.Quit() : releaseObject(xlApp)
             Dim errors = New String(,) {{"Error", "There was an error loading your EXCEL spreadsheet. If this is 2003 saved format (xls) make sure it does not exceed maximum limit of approximately 60000 rows. I was able to load: " + rangecnt.ToString()}}
             Return errors
         End Try
