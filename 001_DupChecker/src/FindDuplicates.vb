@@ -44,9 +44,9 @@ Public Class FindDuplicates
             Case ";"c
                 RBsemicolon.Checked = True
             Case Else
-                ' Another stored delimiter shows under Other; none stored yet is a tab.
+                ' A delimiter of its own shows under Other; none stored yet is a tab.
                 TBother.Text = dup_checker.vl_connection.output_delimiter
-                If dup_checker.vl_connection.output_delimiter = Nothing Then RBtab.Checked = True Else RBother.Checked = True
+                If dup_checker.vl_connection.output_delimiter = Nothing Then dup_checker.vl_connection.output_delimiter = Chr(9) Else RBother.Checked = True
         End Select
         TBother.Text = dup_checker.vl_connection.output_delimiter
 
@@ -68,7 +68,8 @@ Public Class FindDuplicates
 
 
     Private Sub RBtab_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBtab.CheckedChanged
-        dup_checker.vl_connection.output_delimiter = Chr(9)
+        ' The designer checks this button while the form opens, before the stored delimiter is read.
+        If Not initial_load Then dup_checker.vl_connection.output_delimiter = Chr(9)
     End Sub
 
     Private Sub RBcomma_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RBcomma.CheckedChanged

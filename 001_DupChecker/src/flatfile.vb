@@ -80,8 +80,7 @@ Public Class flatfile
                 data = r.ReadLine
                 currentline += 1
                 If currentline >= introwcount Then
-                    ' A NUL or space qualifier is no qualifier, as in filecheck_ok.
-                    If textqualifier <> ChrW(0) AndAlso textqualifier <> " " Then
+                    If Not String.IsNullOrEmpty(CType(textqualifier, String)) Then
                         arrayOfDelimitedFields = util.mySplit(data, delimiter, CType(textqualifier, String), True)
                     Else
                         arrayOfDelimitedFields = Split(data, delimiter)
@@ -221,7 +220,7 @@ Public Class flatfile
                 data = r.ReadLine
                 currentline += 1
                 If currentline >= introwcount Then
-                    If textqualifier <> ChrW(0) AndAlso textqualifier <> " " Then
+                    If Not String.IsNullOrEmpty(CType(textqualifier, String)) Then
                         arrayOfDelimitedFields = util.mySplit(data, delimiter, CType(textqualifier, String), True)
                     Else
                         arrayOfDelimitedFields = Split(data, delimiter)

@@ -55,15 +55,40 @@ Public Class BatchTests
     End Sub
 
     <Fact>
+    Public Sub Batch_OnlyBatchThreadCount_NoResultsFolder_ValueStartingWithDelimiterQualified()
+        Dim folder = NewFolder()
+        Dim arguments = WriteBatch(folder, Sub(batch)
+                                               batch.RBflatfile.Checked = True
+                                               batch.RBsemicolon.Checked = True
+                                           End Sub)
+        ' An .ini that gives only the batch thread count.
+        Dim ini = Path.Combine(folder, "run.ini")
+        File.WriteAllText(ini, File.ReadAllText(ini).Replace("<number_of_threads>2</number_of_threads>", "<number_of_threads>0</number_of_threads>"))
+        Dim people = Path.Combine(folder, "people.csv")
+        File.WriteAllText(people, File.ReadAllText(people).Replace(vbLf & "1,", vbLf & ";1,"))
+        Directory.Delete(Path.Combine(folder, "results"))
+        RunZenvaTo(folder, arguments)
+        Dim lines = File.ReadAllLines(Directory.GetFiles(Path.Combine(folder, "results")).Single())
+        Assert.Contains(lines, Function(l) l.Contains(";"";1"";John Smith;"))
+    End Sub
+
+    <Fact>
     Public Sub Batch_ExcelOutput_WritesWorkbookNamedByF()
         Dim folder = NewFolder()
+        ' The file chosen on the form, in a folder whose name has a space.
+        Dim workbook = Path.Combine(folder, "my results", "out.xls")
+        Directory.CreateDirectory(Path.GetDirectoryName(workbook))
         Dim arguments = WriteBatch(folder, Sub(batch)
                                                batch.RBexcel.Checked = True
                                                batch.CBoptions.Checked = False
+                                               batch.CBoverridefileinbatchmode.Checked = True
+                                               Using New AnswerDialogs(workbook)
+                                                   batch.GNBselectoutputfile.PerformClick()
+                                               End Using
                                            End Sub)
         Assert.StartsWith("-i run.ini -o False -n ALL", arguments)
-        RunZenvaTo(folder, arguments & " -f out.xls")
-        Dim sheet = CType(New Excel.ApplicationClass().Workbooks.Open(Path.Combine(folder, "out.xls")).Worksheets(1), Excel.Worksheet)
+        RunZenvaTo(folder, arguments)
+        Dim sheet = CType(New Excel.ApplicationClass().Workbooks.Open(workbook).Worksheets(1), Excel.Worksheet)
         Assert.Equal("Group#", CType(sheet.Cells(1, 1), Excel.Range).Value)
         Assert.Equal("name", CType(sheet.Cells(1, 4), Excel.Range).Value)
         Assert.Equal("city", CType(sheet.Cells(1, 6), Excel.Range).Value)
@@ -82,6 +107,10 @@ Public Class BatchTests
         File.WriteAllLines(ini, {lines(0), "", lines(2)})
         Assert.Contains("Error in ini file columns.", RunZenvaTo(folder, arguments))
         Assert.Contains("Error in ini file columns.", File.ReadAllText(Path.Combine(folder, "exisecholog.txt")))
+        ' A column the file does not have fails the workers: the run ends with their error.
+        File.WriteAllLines(ini, {lines(0), lines(1).Replace("<col_number>2</col_number>", "<col_number>9</col_number>"), lines(2)})
+        Assert.Contains("Error: please see log file", RunZenvaTo(folder, arguments))
+        Assert.Contains("Index was outside the bounds of the array.", File.ReadAllText(Path.Combine(folder, "exisecholog.txt")))
     End Sub
 
 End Class

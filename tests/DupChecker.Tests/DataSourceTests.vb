@@ -23,6 +23,9 @@ Public Class DataSourceTests
         Assert.Equal({"Smith; John|Boston", "Jones|Denver"}, Rows(table))
         Dim arr = data_table_to_seltevan.get_data_array(con, 0)
         Assert.Equal("Jones", arr(2, 0))
+        ' Without titles a limit of one row gives one row.
+        con.skip_first_record = False
+        Assert.Equal(1, data_table_to_seltevan.get_data(con, 1).Rows.Count)
     End Sub
 
     <Fact>
@@ -35,6 +38,9 @@ Public Class DataSourceTests
         Dim arr = data_table_to_seltevan.get_data_array(con, 0)
         Assert.Equal({2, 1}, {arr.GetUpperBound(0), arr.GetUpperBound(1)})
         Assert.Equal("Denver", arr(2, 1))
+        ' A row limit gives that many rows, each filled.
+        Assert.Equal(1, data_table_to_seltevan.get_data(con, 1).Rows.Count)
+        Assert.Equal("Denver", data_table_to_seltevan.get_data_array(con, 2)(2, 1))
     End Sub
 
     <Fact>
@@ -42,11 +48,18 @@ Public Class DataSourceTests
         Dim folder = NewFolder()
         Dim dictionary = Path.Combine(folder, "people.acl")
         IO.File.WriteAllText(dictionary, "^FORMAT People People x people.fil" & vbCrLf & "^LAYOUT People 16" & vbCrLf & "NAME ASCII 1 10" & vbCrLf & "CITY ASCII 11 6" & vbCrLf & "^REPORT end" & vbCrLf)
-        IO.File.WriteAllText(Path.Combine(folder, "people.fil"), "John SmithBostonMary JonesDenver")
+        ' The file ends in a line break, shorter than a record: no row is made of it.
+        IO.File.WriteAllText(Path.Combine(folder, "people.fil"), "John SmithBostonMary JonesDenver" & vbCrLf)
         Dim con As New exisf040 With {.type = "C"c, .file_name = Path.Combine(folder, "people.fil"), .table_name = "people.fil", .acl_dictionary_file_name = dictionary}
         Dim table = data_table_to_seltevan.get_data(con, 20)
         Assert.Equal({"NAME", "CITY"}, table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
         Assert.Equal({"John Smith|Boston", "Mary Jones|Denver"}, Rows(table))
+        Assert.Equal("Mary Jones", data_table_to_seltevan.get_data_array(con, 0)(2, 0))
+        ' A table whose layout lists no columns reads no records, and the read ends.
+        IO.File.WriteAllText(dictionary, "^FORMAT People People x people.fil" & vbCrLf & "^LAYOUT Other 16" & vbCrLf & "NAME ASCII 1 10" & vbCrLf)
+        Dim load = Threading.Tasks.Task.Run(Function() data_table_to_seltevan.get_data_array(con, 0))
+        Assert.True(load.Wait(5000))
+        Assert.Equal(0, load.Result.GetUpperBound(1) + 1)
     End Sub
 
     <Fact>
@@ -60,6 +73,16 @@ Public Class DataSourceTests
         con.ODBC_type_selection = "S"c
         con.sql_text = "SELECT name FROM people WHERE id = '3'"
         Assert.Equal({"Mary Jones"}, Rows(data_table_to_seltevan.get_data(con, 20)))
+        ' The array that Find Duplicates reads keeps a one-column result.
+        Assert.Equal("Mary Jones", data_table_to_seltevan.get_data_array(con, 0)(1, 0))
+        ' A statement without a result set runs; a table selection with no name runs nothing.
+        con.sql_text = "UPDATE people SET name = name WHERE id = '3'"
+        Assert.Equal({"Your command ran successfully!"}, Rows(data_table_to_seltevan.get_data(con, 20)))
+        Assert.Equal("SUCCESS!", data_table_to_seltevan.get_data_array(con, 0)(0, 0))
+        con.ODBC_type_selection = "T"c
+        con.table_name = ""
+        con.sql_text = ""
+        Assert.Equal("SUCCESS!", data_table_to_seltevan.get_data_array(con, 0)(0, 0))
     End Sub
 
     <Fact>
@@ -118,6 +141,10 @@ Public Class DataSourceTests
         ' A missing flat file.
         Dim flat As New exisf040 With {.type = "F"c, .file_name = Path.Combine(folder, "none.csv"), .delimiter_type = ","c, .skip_first_record = True, .firstLineNumberInATextFile = "1"}
         Assert.Throws(Of FileNotFoundException)(Function() data_table_to_seltevan.get_data_array(flat, 0))
+        ' The Test button's load shows the error instead of an empty grid.
+        Dim shown As New DataTable
+        data_table_to_seltevan.get_data_backgroundp(flat, New ToolStripProgressBar, shown, 20)
+        Assert.Equal("ERROR", shown.Columns(0).ColumnName)
         ' A line with too few fields is left out.
         flat.file_name = Path.Combine(folder, "short.csv")
         IO.File.WriteAllText(flat.file_name, "a,b,c" & vbCrLf & "1,2,3" & vbCrLf & "4,5" & vbCrLf & "6,7,8" & vbCrLf)

@@ -30,6 +30,12 @@ Public Class FindDuplicatesTests
         Try
             Dim folder = NewFolder()
             UsePeople(form, folder)
+            ' A stored delimiter of its own opens under Other and stays.
+            form.vl_connection.output_delimiter = "|"c
+            Using find As New FindDuplicates(form)
+                Assert.True(find.RBother.Checked)
+            End Using
+            Assert.Equal("|"c, form.vl_connection.output_delimiter)
             Dim output = Path.Combine(folder, "out.txt")
             RunFindDuplicates(form, "F"c, output)
             Dim lines = File.ReadAllLines(output)
@@ -44,6 +50,12 @@ Public Class FindDuplicatesTests
             Assert.Equal(2, grouped.Where(Function(g) pairs.Contains(g)).Count())
             Assert.All(grouped, Sub(g) Assert.Contains(pairs, Function(p) ("|" & p & "|").Contains("|" & g & "|")))
             Assert.StartsWith("This is an unregistered product, only first 5of 6 results", lines.Last())
+            ' A column the file no longer has fails the workers: the run ends with their error and
+            ' writes nothing.
+            form.vl_columns(1).col_number = 9
+            RunFindDuplicates(form, "F"c, Path.Combine(folder, "broken.txt"))
+            Assert.False(File.Exists(Path.Combine(folder, "broken.txt")))
+            Assert.Contains("Index was outside the bounds of the array.", Global.DupChecker.DupChecker.error_log)
         Finally
             CloseMainWindow(form)
         End Try

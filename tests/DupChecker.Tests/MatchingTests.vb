@@ -48,6 +48,27 @@ Public Class MatchingTests
     End Sub
 
     <Fact>
+    Public Sub ManualSearch_CancelledInPrePass_NextSearchReloads_ClickWhileRunningIgnored()
+        ClearRegistry()
+        Dim form = StartMainWindow()
+        Try
+            UsePeople(form, NewFolder())
+            form.vl_connection.trackball_field = 25
+            form.vl_connection.reporting_interval = 1
+            form.TLPselect.Controls.Item("1TBselect").Text = "John Smith"
+            form.TLPselect.Controls.Item("2TBselect").Text = "12 Oak Street"
+            Click(form, "GBmanualsearch")
+            Click(form, "GBcancel")
+            WaitFor(Function() Not form.BackgroundWorker1.IsBusy)
+            ' The search clicked again before the first one ends keeps that one's results.
+            Click(form, "GBmanualsearch")
+            Assert.Equal({"John Smith", "Jon Smyth"}, Names(ManualSearch(form, "John Smith", "12 Oak Street")))
+        Finally
+            CloseMainWindow(form)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ManualSearch_PhoneticColumn_MatchesSoundAlike()
         ClearRegistry()
         Dim form = StartMainWindow()
@@ -170,6 +191,11 @@ Public Class MatchingTests
         Finally
             CloseMainWindow(form)
         End Try
+        ' A first segment not yet under HKEY_CURRENT_USER, as SOFTWARE on a new machine, is made.
+        Dim top = "DupCheckerTest" & Guid.NewGuid().ToString("N")
+        Assert.Equal("", New registry().write_registry_valye(top & "\settings", "_key", "value"))
+        Assert.Equal("value", New registry().read_registry_value(top & "\settings", "_key", "none"))
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(top)
     End Sub
 
     ''' <summary>Ticks a box of the Select Columns window as a click does: Checked turns, then Click runs.</summary>
@@ -203,6 +229,16 @@ Public Class MatchingTests
             columns.TLPselect.Controls("3+city").Text = ""
             columns.GNBsavesettings.PerformClick()
             Assert.Equal({"Mary Jones", "Mary Jonas"}, Names(ManualSearch(form, "Mary Jones", "4 Elm Road")))
+
+            ' Match only on a filtered column clears its pattern with the box.
+            columns = New SelectColumns(form)
+            columns.Show()
+            columns.TLPselect.Controls("3+city").Text = "Boston*"
+            Dim match_only = CType(columns.TLPselect.Controls("3|city"), CheckBox)
+            match_only.Checked = True
+            columns.CBdisp_match_only_columnchecked(match_only, EventArgs.Empty)
+            Assert.Equal("", form.vl_columns.Single(Function(c) c.col_name = "city").filter_value)
+            columns.Close()
         Finally
             CloseMainWindow(form)
         End Try
