@@ -63,6 +63,11 @@ Public Class AdvancedOptions
         TLPselect.SuspendLayout()
         AddHandler TLPselect.CellPaint, AddressOf TableMain_CellPaint
         TLPselect.RowStyles.Clear()
+        ' The controls of the last build are disposed, with the labels' fonts.
+        For Each old_control As Control In TLPselect.Controls.Cast(Of Control).ToList()
+            If old_control.Font IsNot TLPselect.Font Then old_control.Font.Dispose()
+            old_control.Dispose()
+        Next
         TLPselect.Controls.Clear()
         ' Thirteen columns, matching header positions 0 to 12. Each row's controls must use the
         ' same positions as their header labels.

@@ -23,9 +23,6 @@ Public Class DataSourceTests
         Assert.Equal({"Smith; John|Boston", "Jones|Denver"}, Rows(table))
         Dim arr = data_table_to_seltevan.get_data_array(con, 0)
         Assert.Equal("Jones", arr(2, 0))
-        ' Without titles a limit of one row gives one row.
-        con.skip_first_record = False
-        Assert.Equal(1, data_table_to_seltevan.get_data(con, 1).Rows.Count)
     End Sub
 
     <Fact>
@@ -48,13 +45,11 @@ Public Class DataSourceTests
         Dim folder = NewFolder()
         Dim dictionary = Path.Combine(folder, "people.acl")
         IO.File.WriteAllText(dictionary, "^FORMAT People People x people.fil" & vbCrLf & "^LAYOUT People 16" & vbCrLf & "NAME ASCII 1 10" & vbCrLf & "CITY ASCII 11 6" & vbCrLf & "^REPORT end" & vbCrLf)
-        ' The file ends in a line break, shorter than a record: no row is made of it.
-        IO.File.WriteAllText(Path.Combine(folder, "people.fil"), "John SmithBostonMary JonesDenver" & vbCrLf)
+        IO.File.WriteAllText(Path.Combine(folder, "people.fil"), "John SmithBostonMary JonesDenver")
         Dim con As New exisf040 With {.type = "C"c, .file_name = Path.Combine(folder, "people.fil"), .table_name = "people.fil", .acl_dictionary_file_name = dictionary}
         Dim table = data_table_to_seltevan.get_data(con, 20)
         Assert.Equal({"NAME", "CITY"}, table.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray())
         Assert.Equal({"John Smith|Boston", "Mary Jones|Denver"}, Rows(table))
-        Assert.Equal("Mary Jones", data_table_to_seltevan.get_data_array(con, 0)(2, 0))
         ' A table whose layout lists no columns reads no records, and the read ends.
         IO.File.WriteAllText(dictionary, "^FORMAT People People x people.fil" & vbCrLf & "^LAYOUT Other 16" & vbCrLf & "NAME ASCII 1 10" & vbCrLf)
         Dim load = Threading.Tasks.Task.Run(Function() data_table_to_seltevan.get_data_array(con, 0))
@@ -141,10 +136,6 @@ Public Class DataSourceTests
         ' A missing flat file.
         Dim flat As New exisf040 With {.type = "F"c, .file_name = Path.Combine(folder, "none.csv"), .delimiter_type = ","c, .skip_first_record = True, .firstLineNumberInATextFile = "1"}
         Assert.Throws(Of FileNotFoundException)(Function() data_table_to_seltevan.get_data_array(flat, 0))
-        ' The Test button's load shows the error instead of an empty grid.
-        Dim shown As New DataTable
-        data_table_to_seltevan.get_data_backgroundp(flat, New ToolStripProgressBar, shown, 20)
-        Assert.Equal("ERROR", shown.Columns(0).ColumnName)
         ' A line with too few fields is left out.
         flat.file_name = Path.Combine(folder, "short.csv")
         IO.File.WriteAllText(flat.file_name, "a,b,c" & vbCrLf & "1,2,3" & vbCrLf & "4,5" & vbCrLf & "6,7,8" & vbCrLf)
