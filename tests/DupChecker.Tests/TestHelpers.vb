@@ -42,7 +42,7 @@ Public Module TestHelpers
 
     ''' <summary>Runs ZenvaTo64.exe in folder with these arguments; returns what it printed.</summary>
     Public Function RunZenvaTo(ByVal folder As String, ByVal arguments As String) As String
-        Dim exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "002_ZenvaTo", "src", "bin",
+        Dim exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "ZenvaTo", "src", "bin",
                                                Path.GetFileName(Path.GetDirectoryName(AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c))), "net48", "ZenvaTo64.exe"))
         Dim info As New ProcessStartInfo("mono", """" & exe & """ " & arguments)
         info.WorkingDirectory = folder
