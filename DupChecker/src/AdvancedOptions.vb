@@ -524,7 +524,7 @@ Public Class AdvancedOptions
     ''' The handlers change dupchecer.vl_columns as each box is clicked. This button calls
     ''' save_settings and then closes the form.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
+    Private Sub GNBsavesettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
         dupchecer.save_settings()
         Me.Close()
     End Sub
@@ -554,7 +554,7 @@ Public Class AdvancedOptions
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBshowhonorific.Click
+    Private Sub GNBshowhonorific_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBshowhonorific.Click
         Dim box As New honorific_prefix
         ' Shows the current titles as one comma-separated line.
         MessageBox.Show(Join(box.honorific_prefix_arr, ","))

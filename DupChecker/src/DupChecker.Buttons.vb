@@ -11,7 +11,7 @@ Partial Public Class DupChecker
         showhelp(HelpProvider1, "Data Sources Microsoft Access Database.htm")
     End Sub
 
-    Private Sub GradientNavigationButton15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton15.Click
+    Private Sub GNBaccesstest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBaccesstest.Click
         test_connection(vl_connection.type)
     End Sub
 
@@ -33,7 +33,7 @@ Partial Public Class DupChecker
         Application.Exit()
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLacl.LinkClicked
+    Private Sub LLacl_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLacl.LinkClicked
         ' The label's shown text is what gets opened, so it must be a valid link or path.
         gotoexisecho(sender, e)
     End Sub
@@ -74,7 +74,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub GradientNavigationButton17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton17.Click
+    Private Sub GNBbatchmodehelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBbatchmodehelp.Click
         showhelp(HelpProvider1, "FindDuplicatesBatchMode.htm")
     End Sub
 #End Region

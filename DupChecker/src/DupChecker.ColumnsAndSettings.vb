@@ -59,12 +59,12 @@ Partial Public Class DupChecker
         Exit Sub
     End Sub
 
-    Private Sub GradientNavigationButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton3.Click
+    Private Sub GNBtestflatfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestflatfile.Click
         test_connection("F")
         Exit Sub
     End Sub
 
-    Private Sub BTtest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestexcel.Click
+    Private Sub GNBtestexcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestexcel.Click
         seltevan_excel.return_excel_columns_background(vl_connection.file_name, vl_connection.worksheet, CBexceltitles.Checked, vl_connection.worksheet_columns, ToolStripProgressBar1)
         test_connection("E")
         Exit Sub
@@ -192,7 +192,7 @@ Partial Public Class DupChecker
         Exit Sub
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
+    Private Sub GNBsavesettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
         save_settings()
         MessageBox.Show("Connection settings saved!")
     End Sub
@@ -340,7 +340,7 @@ Partial Public Class DupChecker
     End Sub
 
 
-    Private Sub GradientNavigationButton16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton16.Click
+    Private Sub GNBselectaccesstable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectaccesstable.Click
         selecttable_Click(sender, e)
     End Sub
 

@@ -26,7 +26,7 @@ Partial Class DupChecker
         Me.RBLflatfile = New System.Windows.Forms.RadioButton()
         Me.TBparams = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
-        Me.GradientNavigationButton7 = New System.Windows.Forms.Button()
+        Me.GNBexcelhelp = New System.Windows.Forms.Button()
         Me.GradientPanel4 = New System.Windows.Forms.Panel()
         Me.LBexcelname = New System.Windows.Forms.Label()
         Me.GNBselectexcel = New System.Windows.Forms.Button()
@@ -37,7 +37,7 @@ Partial Class DupChecker
         Me.CBexceltitles = New System.Windows.Forms.CheckBox()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
-        Me.GradientNavigationButton8 = New System.Windows.Forms.Button()
+        Me.GNBflatfilehelp = New System.Windows.Forms.Button()
         Me.GradientPanel7 = New System.Windows.Forms.Panel()
         Me.LBflatfilename = New System.Windows.Forms.Label()
         Me.GNBselectflatfile = New System.Windows.Forms.Button()
@@ -53,11 +53,11 @@ Partial Class DupChecker
         Me.RBcomma = New System.Windows.Forms.RadioButton()
         Me.RBsemicolon = New System.Windows.Forms.RadioButton()
         Me.RBtab = New System.Windows.Forms.RadioButton()
-        Me.GradientNavigationButton3 = New System.Windows.Forms.Button()
+        Me.GNBtestflatfile = New System.Windows.Forms.Button()
         Me.CBflatfiletitles = New System.Windows.Forms.CheckBox()
         Me.Label25 = New System.Windows.Forms.Label()
         Me.TabPage3 = New System.Windows.Forms.TabPage()
-        Me.GradientNavigationButton10 = New System.Windows.Forms.Button()
+        Me.GNBodbchelp = New System.Windows.Forms.Button()
         Me.GradientPanel3 = New System.Windows.Forms.Panel()
         Me.LBtablename = New System.Windows.Forms.Label()
         Me.GBtableorsql = New System.Windows.Forms.GroupBox()
@@ -83,16 +83,16 @@ Partial Class DupChecker
         Me.GNBtestxmlconnection = New System.Windows.Forms.Button()
         Me.TabPage5 = New System.Windows.Forms.TabPage()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.GradientNavigationButton12 = New System.Windows.Forms.Button()
+        Me.GNBgettingstartedhelp = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TabPage6 = New System.Windows.Forms.TabPage()
-        Me.GradientNavigationButton9 = New System.Windows.Forms.Button()
+        Me.GNBpostgreshelp = New System.Windows.Forms.Button()
         Me.GradientPanel5 = New System.Windows.Forms.Panel()
         Me.LBpgtablename = New System.Windows.Forms.Label()
         Me.GroupBox5 = New System.Windows.Forms.GroupBox()
         Me.LBor = New System.Windows.Forms.Label()
         Me.GNBpgselectview = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton2 = New System.Windows.Forms.Button()
+        Me.GNBpgselecttable = New System.Windows.Forms.Button()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.GNBtestpostgresconnection = New System.Windows.Forms.Button()
         Me.Label17 = New System.Windows.Forms.Label()
@@ -117,7 +117,7 @@ Partial Class DupChecker
         Me.TBsspassword = New System.Windows.Forms.TextBox()
         Me.TBssusername = New System.Windows.Forms.TextBox()
         Me.CBintegrated = New System.Windows.Forms.CheckBox()
-        Me.GradientNavigationButton11 = New System.Windows.Forms.Button()
+        Me.GNBsqlserverhelp = New System.Windows.Forms.Button()
         Me.GradientPanel6 = New System.Windows.Forms.Panel()
         Me.LBsstablename = New System.Windows.Forms.Label()
         Me.GroupBox6 = New System.Windows.Forms.GroupBox()
@@ -138,8 +138,8 @@ Partial Class DupChecker
         Me.GBaccesstableorsql = New System.Windows.Forms.GroupBox()
         Me.Label27 = New System.Windows.Forms.Label()
         Me.GNBselectaccessview = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton15 = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton16 = New System.Windows.Forms.Button()
+        Me.GNBaccesstest = New System.Windows.Forms.Button()
+        Me.GNBselectaccesstable = New System.Windows.Forms.Button()
         Me.BTaccesssql = New System.Windows.Forms.Button()
         Me.Label30 = New System.Windows.Forms.Label()
         Me.GNBaccesshelp = New System.Windows.Forms.Button()
@@ -154,13 +154,13 @@ Partial Class DupChecker
         Me.LBaclfilename = New System.Windows.Forms.Label()
         Me.GNBaclselectfilename = New System.Windows.Forms.Button()
         Me.GNBacltest = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton14 = New System.Windows.Forms.Button()
+        Me.GNBaclhelp = New System.Windows.Forms.Button()
         Me.GNBaclpanel = New System.Windows.Forms.Panel()
         Me.LBacldictionaryfilename = New System.Windows.Forms.Label()
         Me.GNBaclselectdictionary = New System.Windows.Forms.Button()
         Me.LLacl = New System.Windows.Forms.LinkLabel()
         Me.GBtwo = New System.Windows.Forms.GroupBox()
-        Me.GradientNavigationButton1 = New System.Windows.Forms.Button()
+        Me.GNBselectcolumnshelp = New System.Windows.Forms.Button()
         Me.GNBselectcolumns = New System.Windows.Forms.Button()
         Me.GradientPanel2 = New System.Windows.Forms.Panel()
         Me.LBselectedcolumns = New System.Windows.Forms.Label()
@@ -168,7 +168,7 @@ Partial Class DupChecker
         Me.GNBWarning = New System.Windows.Forms.Button()
         Me.GNBminus10 = New System.Windows.Forms.Button()
         Me.GNBplusten = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton4 = New System.Windows.Forms.Button()
+        Me.GNBadvancedoptionshelp = New System.Windows.Forms.Button()
         Me.GNBadvancedoptions = New System.Windows.Forms.Button()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.TLPselect = New System.Windows.Forms.TableLayoutPanel()
@@ -181,18 +181,18 @@ Partial Class DupChecker
         Me.Label29 = New System.Windows.Forms.Label()
         Me.GroupBox7 = New System.Windows.Forms.GroupBox()
         Me.GNBBatchMode = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton17 = New System.Windows.Forms.Button()
+        Me.GNBbatchmodehelp = New System.Windows.Forms.Button()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
-        Me.GradientNavigationButton6 = New System.Windows.Forms.Button()
+        Me.GNBmanualsearchhelp = New System.Windows.Forms.Button()
         Me.GBmanualsearch = New System.Windows.Forms.Button()
         Me.GBcancel = New System.Windows.Forms.Button()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
-        Me.GradientNavigationButton5 = New System.Windows.Forms.Button()
+        Me.GNBfindduplicateshelp = New System.Windows.Forms.Button()
         Me.GBfindduplicates = New System.Windows.Forms.Button()
         Me.GNBsavesettings = New System.Windows.Forms.Button()
         Me.GNBexitapp = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton13 = New System.Windows.Forms.Button()
+        Me.GNBactivatehelp = New System.Windows.Forms.Button()
         Me.GNBactivate = New System.Windows.Forms.Button()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.ToolStripProgressBar1 = New System.Windows.Forms.ToolStripProgressBar()
@@ -487,7 +487,7 @@ Partial Class DupChecker
         'TabPage1
         '
         Me.TabPage1.BackColor = System.Drawing.SystemColors.GradientInactiveCaption
-        Me.TabPage1.Controls.Add(Me.GradientNavigationButton7)
+        Me.TabPage1.Controls.Add(Me.GNBexcelhelp)
         Me.TabPage1.Controls.Add(Me.GradientPanel4)
         Me.TabPage1.Controls.Add(Me.GNBselectexcel)
         Me.TabPage1.Controls.Add(Me.GBexcel)
@@ -498,18 +498,18 @@ Partial Class DupChecker
         Me.TabPage1.TabIndex = 0
         Me.TabPage1.Text = "TabPage1"
         '
-        'GradientNavigationButton7
+        'GNBexcelhelp
         '
-        Me.GradientNavigationButton7.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton7.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton7.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton7.Location = New System.Drawing.Point(3, 13)
-        Me.GradientNavigationButton7.Name = "GradientNavigationButton7"
-        Me.GradientNavigationButton7.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton7.TabIndex = 52
-        Me.GradientNavigationButton7.Text = "?"
-        Me.GradientNavigationButton7.UseVisualStyleBackColor = False
+        Me.GNBexcelhelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBexcelhelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBexcelhelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBexcelhelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBexcelhelp.Location = New System.Drawing.Point(3, 13)
+        Me.GNBexcelhelp.Name = "GNBexcelhelp"
+        Me.GNBexcelhelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBexcelhelp.TabIndex = 52
+        Me.GNBexcelhelp.Text = "?"
+        Me.GNBexcelhelp.UseVisualStyleBackColor = False
         '
         'GradientPanel4
         '
@@ -612,7 +612,7 @@ Partial Class DupChecker
         'TabPage2
         '
         Me.TabPage2.BackColor = System.Drawing.SystemColors.GradientInactiveCaption
-        Me.TabPage2.Controls.Add(Me.GradientNavigationButton8)
+        Me.TabPage2.Controls.Add(Me.GNBflatfilehelp)
         Me.TabPage2.Controls.Add(Me.GradientPanel7)
         Me.TabPage2.Controls.Add(Me.GNBselectflatfile)
         Me.TabPage2.Controls.Add(Me.GBflatfileparameters)
@@ -623,18 +623,18 @@ Partial Class DupChecker
         Me.TabPage2.TabIndex = 1
         Me.TabPage2.Text = "TabPage2"
         '
-        'GradientNavigationButton8
+        'GNBflatfilehelp
         '
-        Me.GradientNavigationButton8.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton8.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton8.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton8.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton8.Location = New System.Drawing.Point(3, 10)
-        Me.GradientNavigationButton8.Name = "GradientNavigationButton8"
-        Me.GradientNavigationButton8.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton8.TabIndex = 55
-        Me.GradientNavigationButton8.Text = "?"
-        Me.GradientNavigationButton8.UseVisualStyleBackColor = False
+        Me.GNBflatfilehelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBflatfilehelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBflatfilehelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBflatfilehelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBflatfilehelp.Location = New System.Drawing.Point(3, 10)
+        Me.GNBflatfilehelp.Name = "GNBflatfilehelp"
+        Me.GNBflatfilehelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBflatfilehelp.TabIndex = 55
+        Me.GNBflatfilehelp.Text = "?"
+        Me.GNBflatfilehelp.UseVisualStyleBackColor = False
         '
         'GradientPanel7
         '
@@ -677,7 +677,7 @@ Partial Class DupChecker
         Me.GBflatfileparameters.Controls.Add(Me.TBtextqualifier)
         Me.GBflatfileparameters.Controls.Add(Me.Label18)
         Me.GBflatfileparameters.Controls.Add(Me.GroupBox8)
-        Me.GBflatfileparameters.Controls.Add(Me.GradientNavigationButton3)
+        Me.GBflatfileparameters.Controls.Add(Me.GNBtestflatfile)
         Me.GBflatfileparameters.Controls.Add(Me.CBflatfiletitles)
         Me.GBflatfileparameters.Controls.Add(Me.Label25)
         Me.GBflatfileparameters.Location = New System.Drawing.Point(6, 42)
@@ -800,17 +800,17 @@ Partial Class DupChecker
         Me.RBtab.Text = "Tab"
         Me.RBtab.UseVisualStyleBackColor = True
         '
-        'GradientNavigationButton3
+        'GNBtestflatfile
         '
-        Me.GradientNavigationButton3.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton3.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton3.Location = New System.Drawing.Point(29, 88)
-        Me.GradientNavigationButton3.Name = "GradientNavigationButton3"
-        Me.GradientNavigationButton3.Size = New System.Drawing.Size(165, 26)
-        Me.GradientNavigationButton3.TabIndex = 48
-        Me.GradientNavigationButton3.Text = "Test Flat File Connection"
-        Me.GradientNavigationButton3.UseVisualStyleBackColor = False
+        Me.GNBtestflatfile.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBtestflatfile.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBtestflatfile.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBtestflatfile.Location = New System.Drawing.Point(29, 88)
+        Me.GNBtestflatfile.Name = "GNBtestflatfile"
+        Me.GNBtestflatfile.Size = New System.Drawing.Size(165, 26)
+        Me.GNBtestflatfile.TabIndex = 48
+        Me.GNBtestflatfile.Text = "Test Flat File Connection"
+        Me.GNBtestflatfile.UseVisualStyleBackColor = False
         '
         'CBflatfiletitles
         '
@@ -835,7 +835,7 @@ Partial Class DupChecker
         'TabPage3
         '
         Me.TabPage3.BackColor = System.Drawing.SystemColors.GradientInactiveCaption
-        Me.TabPage3.Controls.Add(Me.GradientNavigationButton10)
+        Me.TabPage3.Controls.Add(Me.GNBodbchelp)
         Me.TabPage3.Controls.Add(Me.GradientPanel3)
         Me.TabPage3.Controls.Add(Me.GBtableorsql)
         Me.TabPage3.Controls.Add(Me.GBcredentials)
@@ -847,18 +847,18 @@ Partial Class DupChecker
         Me.TabPage3.TabIndex = 2
         Me.TabPage3.Text = "TabPage3"
         '
-        'GradientNavigationButton10
+        'GNBodbchelp
         '
-        Me.GradientNavigationButton10.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton10.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton10.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton10.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton10.Location = New System.Drawing.Point(3, 12)
-        Me.GradientNavigationButton10.Name = "GradientNavigationButton10"
-        Me.GradientNavigationButton10.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton10.TabIndex = 51
-        Me.GradientNavigationButton10.Text = "?"
-        Me.GradientNavigationButton10.UseVisualStyleBackColor = False
+        Me.GNBodbchelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBodbchelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBodbchelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBodbchelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBodbchelp.Location = New System.Drawing.Point(3, 12)
+        Me.GNBodbchelp.Name = "GNBodbchelp"
+        Me.GNBodbchelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBodbchelp.TabIndex = 51
+        Me.GNBodbchelp.Text = "?"
+        Me.GNBodbchelp.UseVisualStyleBackColor = False
         '
         'GradientPanel3
         '
@@ -1119,7 +1119,7 @@ Partial Class DupChecker
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.GradientNavigationButton12)
+        Me.GroupBox1.Controls.Add(Me.GNBgettingstartedhelp)
         Me.GroupBox1.Controls.Add(Me.Label1)
         Me.GroupBox1.Location = New System.Drawing.Point(21, 14)
         Me.GroupBox1.Name = "GroupBox1"
@@ -1128,18 +1128,18 @@ Partial Class DupChecker
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Instructions"
         '
-        'GradientNavigationButton12
+        'GNBgettingstartedhelp
         '
-        Me.GradientNavigationButton12.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton12.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton12.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton12.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton12.Location = New System.Drawing.Point(563, 32)
-        Me.GradientNavigationButton12.Name = "GradientNavigationButton12"
-        Me.GradientNavigationButton12.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton12.TabIndex = 51
-        Me.GradientNavigationButton12.Text = "?"
-        Me.GradientNavigationButton12.UseVisualStyleBackColor = False
+        Me.GNBgettingstartedhelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBgettingstartedhelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBgettingstartedhelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBgettingstartedhelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBgettingstartedhelp.Location = New System.Drawing.Point(563, 32)
+        Me.GNBgettingstartedhelp.Name = "GNBgettingstartedhelp"
+        Me.GNBgettingstartedhelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBgettingstartedhelp.TabIndex = 51
+        Me.GNBgettingstartedhelp.Text = "?"
+        Me.GNBgettingstartedhelp.UseVisualStyleBackColor = False
         '
         'Label1
         '
@@ -1154,7 +1154,7 @@ Partial Class DupChecker
         'TabPage6
         '
         Me.TabPage6.BackColor = System.Drawing.SystemColors.GradientInactiveCaption
-        Me.TabPage6.Controls.Add(Me.GradientNavigationButton9)
+        Me.TabPage6.Controls.Add(Me.GNBpostgreshelp)
         Me.TabPage6.Controls.Add(Me.GradientPanel5)
         Me.TabPage6.Controls.Add(Me.GroupBox5)
         Me.TabPage6.Controls.Add(Me.CBpgssl)
@@ -1177,18 +1177,18 @@ Partial Class DupChecker
         Me.TabPage6.TabIndex = 5
         Me.TabPage6.Text = "TabPage6"
         '
-        'GradientNavigationButton9
+        'GNBpostgreshelp
         '
-        Me.GradientNavigationButton9.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton9.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton9.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton9.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton9.Location = New System.Drawing.Point(3, 8)
-        Me.GradientNavigationButton9.Name = "GradientNavigationButton9"
-        Me.GradientNavigationButton9.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton9.TabIndex = 56
-        Me.GradientNavigationButton9.Text = "?"
-        Me.GradientNavigationButton9.UseVisualStyleBackColor = False
+        Me.GNBpostgreshelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBpostgreshelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBpostgreshelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBpostgreshelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBpostgreshelp.Location = New System.Drawing.Point(3, 8)
+        Me.GNBpostgreshelp.Name = "GNBpostgreshelp"
+        Me.GNBpostgreshelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBpostgreshelp.TabIndex = 56
+        Me.GNBpostgreshelp.Text = "?"
+        Me.GNBpostgreshelp.UseVisualStyleBackColor = False
         '
         'GradientPanel5
         '
@@ -1215,7 +1215,7 @@ Partial Class DupChecker
         '
         Me.GroupBox5.Controls.Add(Me.LBor)
         Me.GroupBox5.Controls.Add(Me.GNBpgselectview)
-        Me.GroupBox5.Controls.Add(Me.GradientNavigationButton2)
+        Me.GroupBox5.Controls.Add(Me.GNBpgselecttable)
         Me.GroupBox5.Controls.Add(Me.Button1)
         Me.GroupBox5.Controls.Add(Me.GNBtestpostgresconnection)
         Me.GroupBox5.Controls.Add(Me.Label17)
@@ -1247,17 +1247,17 @@ Partial Class DupChecker
         Me.GNBpgselectview.Text = "Select View"
         Me.GNBpgselectview.UseVisualStyleBackColor = False
         '
-        'GradientNavigationButton2
+        'GNBpgselecttable
         '
-        Me.GradientNavigationButton2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton2.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton2.Location = New System.Drawing.Point(29, 18)
-        Me.GradientNavigationButton2.Name = "GradientNavigationButton2"
-        Me.GradientNavigationButton2.Size = New System.Drawing.Size(175, 26)
-        Me.GradientNavigationButton2.TabIndex = 50
-        Me.GradientNavigationButton2.Text = "Select Table"
-        Me.GradientNavigationButton2.UseVisualStyleBackColor = False
+        Me.GNBpgselecttable.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBpgselecttable.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBpgselecttable.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBpgselecttable.Location = New System.Drawing.Point(29, 18)
+        Me.GNBpgselecttable.Name = "GNBpgselecttable"
+        Me.GNBpgselecttable.Size = New System.Drawing.Size(175, 26)
+        Me.GNBpgselecttable.TabIndex = 50
+        Me.GNBpgselecttable.Text = "Select Table"
+        Me.GNBpgselecttable.UseVisualStyleBackColor = False
         '
         'Button1
         '
@@ -1407,7 +1407,7 @@ Partial Class DupChecker
         Me.TabPage7.Controls.Add(Me.CMBdatabasenames)
         Me.TabPage7.Controls.Add(Me.GBmssecurity)
         Me.TabPage7.Controls.Add(Me.CBintegrated)
-        Me.TabPage7.Controls.Add(Me.GradientNavigationButton11)
+        Me.TabPage7.Controls.Add(Me.GNBsqlserverhelp)
         Me.TabPage7.Controls.Add(Me.GradientPanel6)
         Me.TabPage7.Controls.Add(Me.GroupBox6)
         Me.TabPage7.Controls.Add(Me.Label20)
@@ -1484,18 +1484,18 @@ Partial Class DupChecker
         Me.CBintegrated.Text = "Integrated (Trusted)"
         Me.CBintegrated.UseVisualStyleBackColor = True
         '
-        'GradientNavigationButton11
+        'GNBsqlserverhelp
         '
-        Me.GradientNavigationButton11.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton11.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton11.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton11.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton11.Location = New System.Drawing.Point(3, 6)
-        Me.GradientNavigationButton11.Name = "GradientNavigationButton11"
-        Me.GradientNavigationButton11.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton11.TabIndex = 66
-        Me.GradientNavigationButton11.Text = "?"
-        Me.GradientNavigationButton11.UseVisualStyleBackColor = False
+        Me.GNBsqlserverhelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBsqlserverhelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBsqlserverhelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBsqlserverhelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBsqlserverhelp.Location = New System.Drawing.Point(3, 6)
+        Me.GNBsqlserverhelp.Name = "GNBsqlserverhelp"
+        Me.GNBsqlserverhelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBsqlserverhelp.TabIndex = 66
+        Me.GNBsqlserverhelp.Text = "?"
+        Me.GNBsqlserverhelp.UseVisualStyleBackColor = False
         '
         'GradientPanel6
         '
@@ -1686,8 +1686,8 @@ Partial Class DupChecker
         '
         Me.GBaccesstableorsql.Controls.Add(Me.Label27)
         Me.GBaccesstableorsql.Controls.Add(Me.GNBselectaccessview)
-        Me.GBaccesstableorsql.Controls.Add(Me.GradientNavigationButton15)
-        Me.GBaccesstableorsql.Controls.Add(Me.GradientNavigationButton16)
+        Me.GBaccesstableorsql.Controls.Add(Me.GNBaccesstest)
+        Me.GBaccesstableorsql.Controls.Add(Me.GNBselectaccesstable)
         Me.GBaccesstableorsql.Controls.Add(Me.BTaccesssql)
         Me.GBaccesstableorsql.Controls.Add(Me.Label30)
         Me.GBaccesstableorsql.Location = New System.Drawing.Point(9, 113)
@@ -1718,29 +1718,29 @@ Partial Class DupChecker
         Me.GNBselectaccessview.Text = "Select View"
         Me.GNBselectaccessview.UseVisualStyleBackColor = False
         '
-        'GradientNavigationButton15
+        'GNBaccesstest
         '
-        Me.GradientNavigationButton15.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton15.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton15.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton15.Location = New System.Drawing.Point(662, 19)
-        Me.GradientNavigationButton15.Name = "GradientNavigationButton15"
-        Me.GradientNavigationButton15.Size = New System.Drawing.Size(165, 26)
-        Me.GradientNavigationButton15.TabIndex = 51
-        Me.GradientNavigationButton15.Text = "Test Access Connection"
-        Me.GradientNavigationButton15.UseVisualStyleBackColor = False
+        Me.GNBaccesstest.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBaccesstest.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBaccesstest.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBaccesstest.Location = New System.Drawing.Point(662, 19)
+        Me.GNBaccesstest.Name = "GNBaccesstest"
+        Me.GNBaccesstest.Size = New System.Drawing.Size(165, 26)
+        Me.GNBaccesstest.TabIndex = 51
+        Me.GNBaccesstest.Text = "Test Access Connection"
+        Me.GNBaccesstest.UseVisualStyleBackColor = False
         '
-        'GradientNavigationButton16
+        'GNBselectaccesstable
         '
-        Me.GradientNavigationButton16.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton16.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton16.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton16.Location = New System.Drawing.Point(32, 19)
-        Me.GradientNavigationButton16.Name = "GradientNavigationButton16"
-        Me.GradientNavigationButton16.Size = New System.Drawing.Size(175, 26)
-        Me.GradientNavigationButton16.TabIndex = 50
-        Me.GradientNavigationButton16.Text = "Select Table"
-        Me.GradientNavigationButton16.UseVisualStyleBackColor = False
+        Me.GNBselectaccesstable.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBselectaccesstable.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBselectaccesstable.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBselectaccesstable.Location = New System.Drawing.Point(32, 19)
+        Me.GNBselectaccesstable.Name = "GNBselectaccesstable"
+        Me.GNBselectaccesstable.Size = New System.Drawing.Size(175, 26)
+        Me.GNBselectaccesstable.TabIndex = 50
+        Me.GNBselectaccesstable.Text = "Select Table"
+        Me.GNBselectaccesstable.UseVisualStyleBackColor = False
         '
         'BTaccesssql
         '
@@ -1828,7 +1828,7 @@ Partial Class DupChecker
         '
         Me.TabPage9.BackColor = System.Drawing.SystemColors.GradientInactiveCaption
         Me.TabPage9.Controls.Add(Me.GBaclparameters)
-        Me.TabPage9.Controls.Add(Me.GradientNavigationButton14)
+        Me.TabPage9.Controls.Add(Me.GNBaclhelp)
         Me.TabPage9.Controls.Add(Me.GNBaclpanel)
         Me.TabPage9.Controls.Add(Me.GNBaclselectdictionary)
         Me.TabPage9.Controls.Add(Me.LLacl)
@@ -1896,18 +1896,18 @@ Partial Class DupChecker
         Me.GNBacltest.Text = "Test ACL connection"
         Me.GNBacltest.UseVisualStyleBackColor = False
         '
-        'GradientNavigationButton14
+        'GNBaclhelp
         '
-        Me.GradientNavigationButton14.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton14.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton14.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton14.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton14.Location = New System.Drawing.Point(10, 25)
-        Me.GradientNavigationButton14.Name = "GradientNavigationButton14"
-        Me.GradientNavigationButton14.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton14.TabIndex = 58
-        Me.GradientNavigationButton14.Text = "?"
-        Me.GradientNavigationButton14.UseVisualStyleBackColor = False
+        Me.GNBaclhelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBaclhelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBaclhelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBaclhelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBaclhelp.Location = New System.Drawing.Point(10, 25)
+        Me.GNBaclhelp.Name = "GNBaclhelp"
+        Me.GNBaclhelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBaclhelp.TabIndex = 58
+        Me.GNBaclhelp.Text = "?"
+        Me.GNBaclhelp.UseVisualStyleBackColor = False
         '
         'GNBaclpanel
         '
@@ -1957,7 +1957,7 @@ Partial Class DupChecker
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.GBtwo.BackColor = System.Drawing.SystemColors.GradientInactiveCaption
         Me.TableLayoutPanel1.SetColumnSpan(Me.GBtwo, 3)
-        Me.GBtwo.Controls.Add(Me.GradientNavigationButton1)
+        Me.GBtwo.Controls.Add(Me.GNBselectcolumnshelp)
         Me.GBtwo.Controls.Add(Me.GNBselectcolumns)
         Me.GBtwo.Controls.Add(Me.GradientPanel2)
         Me.GBtwo.Location = New System.Drawing.Point(3, 284)
@@ -1969,17 +1969,17 @@ Partial Class DupChecker
         Me.GBtwo.Text = "STEP 2: Select columns for comparison and any matching values"
         Me.GBtwo.Visible = False
         '
-        'GradientNavigationButton1
+        'GNBselectcolumnshelp
         '
-        Me.GradientNavigationButton1.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton1.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton1.Location = New System.Drawing.Point(13, 21)
-        Me.GradientNavigationButton1.Name = "GradientNavigationButton1"
-        Me.GradientNavigationButton1.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton1.TabIndex = 50
-        Me.GradientNavigationButton1.Text = "?"
-        Me.GradientNavigationButton1.UseVisualStyleBackColor = False
+        Me.GNBselectcolumnshelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBselectcolumnshelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBselectcolumnshelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBselectcolumnshelp.Location = New System.Drawing.Point(13, 21)
+        Me.GNBselectcolumnshelp.Name = "GNBselectcolumnshelp"
+        Me.GNBselectcolumnshelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBselectcolumnshelp.TabIndex = 50
+        Me.GNBselectcolumnshelp.Text = "?"
+        Me.GNBselectcolumnshelp.UseVisualStyleBackColor = False
         '
         'GNBselectcolumns
         '
@@ -2020,7 +2020,7 @@ Partial Class DupChecker
         Me.GBthree.Controls.Add(Me.GNBWarning)
         Me.GBthree.Controls.Add(Me.GNBminus10)
         Me.GBthree.Controls.Add(Me.GNBplusten)
-        Me.GBthree.Controls.Add(Me.GradientNavigationButton4)
+        Me.GBthree.Controls.Add(Me.GNBadvancedoptionshelp)
         Me.GBthree.Controls.Add(Me.GNBadvancedoptions)
         Me.GBthree.Controls.Add(Me.GroupBox2)
         Me.GBthree.Controls.Add(Me.TBvalue)
@@ -2071,17 +2071,17 @@ Partial Class DupChecker
         Me.GNBplusten.Text = "+10"
         Me.GNBplusten.UseVisualStyleBackColor = False
         '
-        'GradientNavigationButton4
+        'GNBadvancedoptionshelp
         '
-        Me.GradientNavigationButton4.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton4.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton4.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton4.Location = New System.Drawing.Point(13, 104)
-        Me.GradientNavigationButton4.Name = "GradientNavigationButton4"
-        Me.GradientNavigationButton4.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton4.TabIndex = 51
-        Me.GradientNavigationButton4.Text = "?"
-        Me.GradientNavigationButton4.UseVisualStyleBackColor = False
+        Me.GNBadvancedoptionshelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBadvancedoptionshelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBadvancedoptionshelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBadvancedoptionshelp.Location = New System.Drawing.Point(13, 104)
+        Me.GNBadvancedoptionshelp.Name = "GNBadvancedoptionshelp"
+        Me.GNBadvancedoptionshelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBadvancedoptionshelp.TabIndex = 51
+        Me.GNBadvancedoptionshelp.Text = "?"
+        Me.GNBadvancedoptionshelp.UseVisualStyleBackColor = False
         '
         'GNBadvancedoptions
         '
@@ -2206,7 +2206,7 @@ Partial Class DupChecker
         'GroupBox7
         '
         Me.GroupBox7.Controls.Add(Me.GNBBatchMode)
-        Me.GroupBox7.Controls.Add(Me.GradientNavigationButton17)
+        Me.GroupBox7.Controls.Add(Me.GNBbatchmodehelp)
         Me.GroupBox7.Location = New System.Drawing.Point(287, 17)
         Me.GroupBox7.Name = "GroupBox7"
         Me.GroupBox7.Size = New System.Drawing.Size(200, 56)
@@ -2226,18 +2226,18 @@ Partial Class DupChecker
         Me.GNBBatchMode.Text = "BATCH MODE"
         Me.GNBBatchMode.UseVisualStyleBackColor = False
         '
-        'GradientNavigationButton17
+        'GNBbatchmodehelp
         '
-        Me.GradientNavigationButton17.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton17.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton17.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton17.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton17.Location = New System.Drawing.Point(10, 19)
-        Me.GradientNavigationButton17.Name = "GradientNavigationButton17"
-        Me.GradientNavigationButton17.Size = New System.Drawing.Size(29, 23)
-        Me.GradientNavigationButton17.TabIndex = 51
-        Me.GradientNavigationButton17.Text = "?"
-        Me.GradientNavigationButton17.UseVisualStyleBackColor = False
+        Me.GNBbatchmodehelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBbatchmodehelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBbatchmodehelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBbatchmodehelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBbatchmodehelp.Location = New System.Drawing.Point(10, 19)
+        Me.GNBbatchmodehelp.Name = "GNBbatchmodehelp"
+        Me.GNBbatchmodehelp.Size = New System.Drawing.Size(29, 23)
+        Me.GNBbatchmodehelp.TabIndex = 51
+        Me.GNBbatchmodehelp.Text = "?"
+        Me.GNBbatchmodehelp.UseVisualStyleBackColor = False
         '
         'Label9
         '
@@ -2251,7 +2251,7 @@ Partial Class DupChecker
         '
         'GroupBox4
         '
-        Me.GroupBox4.Controls.Add(Me.GradientNavigationButton6)
+        Me.GroupBox4.Controls.Add(Me.GNBmanualsearchhelp)
         Me.GroupBox4.Controls.Add(Me.GBmanualsearch)
         Me.GroupBox4.Controls.Add(Me.GBcancel)
         Me.GroupBox4.Location = New System.Drawing.Point(528, 18)
@@ -2261,18 +2261,18 @@ Partial Class DupChecker
         Me.GroupBox4.TabStop = False
         Me.GroupBox4.Text = "Look for matches for manual search text"
         '
-        'GradientNavigationButton6
+        'GNBmanualsearchhelp
         '
-        Me.GradientNavigationButton6.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton6.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton6.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton6.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton6.Location = New System.Drawing.Point(16, 19)
-        Me.GradientNavigationButton6.Name = "GradientNavigationButton6"
-        Me.GradientNavigationButton6.Size = New System.Drawing.Size(29, 23)
-        Me.GradientNavigationButton6.TabIndex = 50
-        Me.GradientNavigationButton6.Text = "?"
-        Me.GradientNavigationButton6.UseVisualStyleBackColor = False
+        Me.GNBmanualsearchhelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBmanualsearchhelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBmanualsearchhelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBmanualsearchhelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBmanualsearchhelp.Location = New System.Drawing.Point(16, 19)
+        Me.GNBmanualsearchhelp.Name = "GNBmanualsearchhelp"
+        Me.GNBmanualsearchhelp.Size = New System.Drawing.Size(29, 23)
+        Me.GNBmanualsearchhelp.TabIndex = 50
+        Me.GNBmanualsearchhelp.Text = "?"
+        Me.GNBmanualsearchhelp.UseVisualStyleBackColor = False
         '
         'GBmanualsearch
         '
@@ -2301,7 +2301,7 @@ Partial Class DupChecker
         '
         'GroupBox3
         '
-        Me.GroupBox3.Controls.Add(Me.GradientNavigationButton5)
+        Me.GroupBox3.Controls.Add(Me.GNBfindduplicateshelp)
         Me.GroupBox3.Controls.Add(Me.GBfindduplicates)
         Me.GroupBox3.Location = New System.Drawing.Point(9, 18)
         Me.GroupBox3.Name = "GroupBox3"
@@ -2310,18 +2310,18 @@ Partial Class DupChecker
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "Interactively find duplicates"
         '
-        'GradientNavigationButton5
+        'GNBfindduplicateshelp
         '
-        Me.GradientNavigationButton5.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton5.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton5.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton5.Location = New System.Drawing.Point(6, 18)
-        Me.GradientNavigationButton5.Name = "GradientNavigationButton5"
-        Me.GradientNavigationButton5.Size = New System.Drawing.Size(29, 23)
-        Me.GradientNavigationButton5.TabIndex = 50
-        Me.GradientNavigationButton5.Text = "?"
-        Me.GradientNavigationButton5.UseVisualStyleBackColor = False
+        Me.GNBfindduplicateshelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBfindduplicateshelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBfindduplicateshelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBfindduplicateshelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBfindduplicateshelp.Location = New System.Drawing.Point(6, 18)
+        Me.GNBfindduplicateshelp.Name = "GNBfindduplicateshelp"
+        Me.GNBfindduplicateshelp.Size = New System.Drawing.Size(29, 23)
+        Me.GNBfindduplicateshelp.TabIndex = 50
+        Me.GNBfindduplicateshelp.Text = "?"
+        Me.GNBfindduplicateshelp.UseVisualStyleBackColor = False
         '
         'GBfindduplicates
         '
@@ -2360,18 +2360,18 @@ Partial Class DupChecker
         Me.GNBexitapp.Text = "Exit EldeDor"
         Me.GNBexitapp.UseVisualStyleBackColor = False
         '
-        'GradientNavigationButton13
+        'GNBactivatehelp
         '
-        Me.GradientNavigationButton13.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton13.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
-        Me.GradientNavigationButton13.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton13.ForeColor = System.Drawing.Color.Black
-        Me.GradientNavigationButton13.Location = New System.Drawing.Point(817, 598)
-        Me.GradientNavigationButton13.Name = "GradientNavigationButton13"
-        Me.GradientNavigationButton13.Size = New System.Drawing.Size(21, 23)
-        Me.GradientNavigationButton13.TabIndex = 71
-        Me.GradientNavigationButton13.Text = "?"
-        Me.GradientNavigationButton13.UseVisualStyleBackColor = False
+        Me.GNBactivatehelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GNBactivatehelp.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+        Me.GNBactivatehelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBactivatehelp.ForeColor = System.Drawing.Color.Black
+        Me.GNBactivatehelp.Location = New System.Drawing.Point(817, 598)
+        Me.GNBactivatehelp.Name = "GNBactivatehelp"
+        Me.GNBactivatehelp.Size = New System.Drawing.Size(21, 23)
+        Me.GNBactivatehelp.TabIndex = 71
+        Me.GNBactivatehelp.Text = "?"
+        Me.GNBactivatehelp.UseVisualStyleBackColor = False
         '
         'GNBactivate
         '
@@ -2447,7 +2447,7 @@ Partial Class DupChecker
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.BackColor = System.Drawing.SystemColors.GradientActiveCaption
         Me.ClientSize = New System.Drawing.Size(887, 649)
-        Me.Controls.Add(Me.GradientNavigationButton13)
+        Me.Controls.Add(Me.GNBactivatehelp)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.GNBactivate)
         Me.Controls.Add(Me.GNBexitapp)

@@ -548,7 +548,7 @@ Partial Public Class DupChecker
     End Sub
 
 
-    Private Sub GradientNavigationButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GBcancel.Click
+    Private Sub GBcancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GBcancel.Click
         Me.BackgroundWorker1.CancelAsync()
         GBcancel.Visible = False
     End Sub
@@ -559,7 +559,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TBpgpassword.TextChanged
+    Private Sub TBpgpassword_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TBpgpassword.TextChanged
         If initial_load = False Then
             vl_connection.password = TBpgpassword.Text
         End If
@@ -584,7 +584,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBpgssl.CheckedChanged
+    Private Sub CBpgssl_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBpgssl.CheckedChanged
         If initial_load = False Then
             vl_connection.ssl = CBpgssl.Checked
         End If
@@ -594,11 +594,11 @@ Partial Public Class DupChecker
         test_connection(vl_connection.type)
     End Sub
 
-    Private Sub GradientNavigationButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton2.Click
+    Private Sub GNBpgselecttable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBpgselecttable.Click
         selecttable_Click(sender, e)
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim EnterSQLform As New EnterSQL(Me)
         EnterSQLform.Show()
     End Sub
@@ -781,15 +781,15 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub GradientNavigationButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton7.Click
+    Private Sub GNBexcelhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBexcelhelp.Click
         showhelp(HelpProvider1, "Excel Data Souce.htm")
     End Sub
 
-    Private Sub GradientNavigationButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton8.Click
+    Private Sub GNBflatfilehelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBflatfilehelp.Click
         showhelp(HelpProvider1, "Data Sources Delimited Flat file.htm")
     End Sub
 
-    Private Sub GradientNavigationButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton10.Click
+    Private Sub GNBodbchelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBodbchelp.Click
         showhelp(HelpProvider1, "ODBC.htm")
     End Sub
 
@@ -797,35 +797,35 @@ Partial Public Class DupChecker
         showhelp(HelpProvider1, "Data Sources XML.htm")
     End Sub
 
-    Private Sub GradientNavigationButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton9.Click
+    Private Sub GNBpostgreshelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBpostgreshelp.Click
         showhelp(HelpProvider1, "Postgres ODBC.htm")
     End Sub
 
-    Private Sub GradientNavigationButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton11.Click
+    Private Sub GNBsqlserverhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsqlserverhelp.Click
         showhelp(HelpProvider1, "Data Sources Microsoft SQL Server.htm")
     End Sub
 
-    Private Sub GradientNavigationButton12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton12.Click
+    Private Sub GNBgettingstartedhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBgettingstartedhelp.Click
         showhelp(HelpProvider1, "Getting Started With SeltevanEcho.htm")
     End Sub
 
-    Private Sub GradientNavigationButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton1.Click
+    Private Sub GNBselectcolumnshelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectcolumnshelp.Click
         showhelp(HelpProvider1, "Select Columns.htm")
     End Sub
 
-    Private Sub GradientNavigationButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton4.Click
+    Private Sub GNBadvancedoptionshelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBadvancedoptionshelp.Click
         showhelp(HelpProvider1, "Advanced Options.htm")
     End Sub
 
-    Private Sub GradientNavigationButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton5.Click
+    Private Sub GNBfindduplicateshelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBfindduplicateshelp.Click
         showhelp(HelpProvider1, "Find Duplicates.htm")
     End Sub
 
-    Private Sub GradientNavigationButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton6.Click
+    Private Sub GNBmanualsearchhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBmanualsearchhelp.Click
         showhelp(HelpProvider1, "Manual Search.htm")
     End Sub
 
-    Private Sub GradientNavigationButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton13.Click
+    Private Sub GNBactivatehelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBactivatehelp.Click
         showhelp(HelpProvider1, "Activating and Deactivating.htm")
     End Sub
 
@@ -837,7 +837,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub GradientNavigationButton14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton14.Click
+    Private Sub GNBaclhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBaclhelp.Click
         showhelp(HelpProvider1, "Data Sources ACL (audit exchange).htm")
     End Sub
 End Class

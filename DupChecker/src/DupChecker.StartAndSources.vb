@@ -26,7 +26,7 @@ Partial Public Class DupChecker
         Windows.Forms.Application.Exit()
     End Sub
 
-    Private Sub CategoryWizard_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub DupChecker_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
     End Sub
 
     Private Sub Updatecmb_worksheet(ByVal filename As String, ByVal worksheet As String)
@@ -444,7 +444,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBLflatfile.CheckedChanged
+    Private Sub RBLflatfile_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBLflatfile.CheckedChanged
         If RBLflatfile.Checked Then
             Me.TBparams.SelectedTab = Me.TBparams.TabPages.Item(1)
             vl_connection.type = "F"c

@@ -21,26 +21,26 @@ Partial Public Class DupChecker
     Private WithEvents GradientPanel11 As System.Windows.Forms.Panel
     Private WithEvents GNBaclselectfilename As System.Windows.Forms.Button
     Private WithEvents GNBacltest As System.Windows.Forms.Button
-    Private WithEvents GradientNavigationButton14 As System.Windows.Forms.Button
+    Private WithEvents GNBaclhelp As System.Windows.Forms.Button
     Private WithEvents GNBaclpanel As System.Windows.Forms.Panel
     Private WithEvents GNBaclselectdictionary As System.Windows.Forms.Button
-    Private WithEvents GradientNavigationButton1 As System.Windows.Forms.Button
+    Private WithEvents GNBselectcolumnshelp As System.Windows.Forms.Button
     Private WithEvents GNBselectcolumns As System.Windows.Forms.Button
     Private WithEvents GradientPanel2 As System.Windows.Forms.Panel
     Private WithEvents GNBWarning As System.Windows.Forms.Button
     Private WithEvents GNBminus10 As System.Windows.Forms.Button
     Private WithEvents GNBplusten As System.Windows.Forms.Button
-    Private WithEvents GradientNavigationButton4 As System.Windows.Forms.Button
+    Private WithEvents GNBadvancedoptionshelp As System.Windows.Forms.Button
     Private WithEvents GNBadvancedoptions As System.Windows.Forms.Button
     Private WithEvents GNBBatchMode As System.Windows.Forms.Button
-    Private WithEvents GradientNavigationButton17 As System.Windows.Forms.Button
-    Private WithEvents GradientNavigationButton6 As System.Windows.Forms.Button
+    Private WithEvents GNBbatchmodehelp As System.Windows.Forms.Button
+    Private WithEvents GNBmanualsearchhelp As System.Windows.Forms.Button
     Private WithEvents GBmanualsearch As System.Windows.Forms.Button
-    Private WithEvents GradientNavigationButton5 As System.Windows.Forms.Button
+    Private WithEvents GNBfindduplicateshelp As System.Windows.Forms.Button
     Private WithEvents GBfindduplicates As System.Windows.Forms.Button
     Private WithEvents GNBsavesettings As System.Windows.Forms.Button
     Private WithEvents GNBexitapp As System.Windows.Forms.Button
-    Private WithEvents GradientNavigationButton13 As System.Windows.Forms.Button
+    Private WithEvents GNBactivatehelp As System.Windows.Forms.Button
     Private WithEvents GNBactivate As System.Windows.Forms.Button
 
 #End Region

@@ -31,7 +31,7 @@ Partial Class EnterSQL
         Me.ToolStripProgressBar1 = New System.Windows.Forms.ToolStripProgressBar()
         Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
         Me.GNBsavesettings = New System.Windows.Forms.Button()
-        Me.GradientNavigationButton6 = New System.Windows.Forms.Button()
+        Me.GNBhelp = New System.Windows.Forms.Button()
         Me.GNBtestodbc = New System.Windows.Forms.Button()
         Me.GBcancel = New System.Windows.Forms.Button()
         Me.StatusStrip1.SuspendLayout()
@@ -112,17 +112,17 @@ Partial Class EnterSQL
         Me.GNBsavesettings.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.GNBsavesettings.UseVisualStyleBackColor = True
         '
-        'GradientNavigationButton6
+        'GNBhelp
         '
-        Me.GradientNavigationButton6.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton6.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton6.Location = New System.Drawing.Point(543, 9)
-        Me.GradientNavigationButton6.Name = "GradientNavigationButton6"
-        Me.GradientNavigationButton6.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton6.TabIndex = 51
-        Me.GradientNavigationButton6.Text = "?"
-        Me.GradientNavigationButton6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.GradientNavigationButton6.UseVisualStyleBackColor = True
+        Me.GNBhelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBhelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBhelp.Location = New System.Drawing.Point(543, 9)
+        Me.GNBhelp.Name = "GNBhelp"
+        Me.GNBhelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBhelp.TabIndex = 51
+        Me.GNBhelp.Text = "?"
+        Me.GNBhelp.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.GNBhelp.UseVisualStyleBackColor = True
         '
         'GNBtestodbc
         '
@@ -157,7 +157,7 @@ Partial Class EnterSQL
         Me.ClientSize = New System.Drawing.Size(584, 580)
         Me.Controls.Add(Me.GBcancel)
         Me.Controls.Add(Me.GNBtestodbc)
-        Me.Controls.Add(Me.GradientNavigationButton6)
+        Me.Controls.Add(Me.GNBhelp)
         Me.Controls.Add(Me.GNBsavesettings)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.Label2)
@@ -181,7 +181,7 @@ Partial Class EnterSQL
     Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents GNBsavesettings As System.Windows.Forms.Button
-    Friend WithEvents GradientNavigationButton6 As System.Windows.Forms.Button
+    Friend WithEvents GNBhelp As System.Windows.Forms.Button
     Friend WithEvents GNBtestodbc As System.Windows.Forms.Button
     Friend WithEvents GBcancel As System.Windows.Forms.Button
 End Class

@@ -104,7 +104,7 @@ Public Class EnterSQL
         vl_dupchecker = dc
     End Sub
 
-    Private Sub GradientNavigationButton6_Click(sender As System.Object, e As System.EventArgs) Handles GradientNavigationButton6.Click
+    Private Sub GNBhelp_Click(sender As System.Object, e As System.EventArgs) Handles GNBhelp.Click
         vl_dupchecker.showhelp(vl_dupchecker.HelpProvider1, "Enter SQL.htm")
     End Sub
 

@@ -111,7 +111,7 @@ Public Class FindDuplicates
         End If
     End Sub
 
-    Private Sub BTselectexcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
+    Private Sub GNBselectoutputfile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
         If dup_checker.vl_connection.output_to = "E" Then
             SaveFileDialog1.DefaultExt = "xls"
         Else
@@ -152,7 +152,7 @@ Public Class FindDuplicates
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
+    Private Sub GNBsavesettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
         dup_checker.save_settings()
     End Sub
 

@@ -44,7 +44,7 @@ Partial Class FindDuplicatesBatch
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TBthreads = New System.Windows.Forms.MaskedTextBox()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.GradientNavigationButton1 = New System.Windows.Forms.Button()
+        Me.GNBoverridefilehelp = New System.Windows.Forms.Button()
         Me.CBoverridefileinbatchmode = New System.Windows.Forms.CheckBox()
         Me.CBoptions = New System.Windows.Forms.CheckBox()
         Me.GNBselectoutputfile = New System.Windows.Forms.Button()
@@ -255,7 +255,7 @@ Partial Class FindDuplicatesBatch
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.GradientNavigationButton1)
+        Me.GroupBox2.Controls.Add(Me.GNBoverridefilehelp)
         Me.GroupBox2.Controls.Add(Me.CBoverridefileinbatchmode)
         Me.GroupBox2.Controls.Add(Me.CBoptions)
         Me.GroupBox2.Controls.Add(Me.GNBselectoutputfile)
@@ -267,17 +267,17 @@ Partial Class FindDuplicatesBatch
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "STEP 3 - select output file"
         '
-        'GradientNavigationButton1
+        'GNBoverridefilehelp
         '
-        Me.GradientNavigationButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.GradientNavigationButton1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GradientNavigationButton1.Location = New System.Drawing.Point(201, 61)
-        Me.GradientNavigationButton1.Name = "GradientNavigationButton1"
-        Me.GradientNavigationButton1.Size = New System.Drawing.Size(29, 26)
-        Me.GradientNavigationButton1.TabIndex = 53
-        Me.GradientNavigationButton1.Text = "?"
-        Me.GradientNavigationButton1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.GradientNavigationButton1.UseVisualStyleBackColor = True
+        Me.GNBoverridefilehelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.GNBoverridefilehelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GNBoverridefilehelp.Location = New System.Drawing.Point(201, 61)
+        Me.GNBoverridefilehelp.Name = "GNBoverridefilehelp"
+        Me.GNBoverridefilehelp.Size = New System.Drawing.Size(29, 26)
+        Me.GNBoverridefilehelp.TabIndex = 53
+        Me.GNBoverridefilehelp.Text = "?"
+        Me.GNBoverridefilehelp.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.GNBoverridefilehelp.UseVisualStyleBackColor = True
         '
         'CBoverridefileinbatchmode
         '
@@ -478,5 +478,5 @@ Partial Class FindDuplicatesBatch
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents CBoverridefileinbatchmode As System.Windows.Forms.CheckBox
     Friend WithEvents GNBstatus As System.Windows.Forms.Button
-    Friend WithEvents GradientNavigationButton1 As System.Windows.Forms.Button
+    Friend WithEvents GNBoverridefilehelp As System.Windows.Forms.Button
 End Class

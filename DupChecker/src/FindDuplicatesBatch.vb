@@ -113,7 +113,7 @@ Public Class FindDuplicatesBatch
     ''' Mirrors the constructor: the output file button and its label are active only while override
     ''' is checked.
     ''' </summary>
-    Private Sub CBoverridefileinbatchmode_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBoverridefileinbatchmode.CheckedChanged
+    Private Sub CBoverridefileinbatchmode_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBoverridefileinbatchmode.CheckedChanged
         If CBoverridefileinbatchmode.Checked Then
             GNBselectoutputfile.Enabled = True
             LBfileselected.Visible = True
@@ -173,7 +173,7 @@ Public Class FindDuplicatesBatch
     ''' <summary>
     ''' The default extension follows the current output type: xls for Excel, txt otherwise.
     ''' </summary>
-    Private Sub BTselectexcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
+    Private Sub GNBselectoutputfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
         If dup_checker.vl_connection.batch_output_to = "E" Then
             SaveFileDialog1.DefaultExt = "xls"
         Else
@@ -496,7 +496,7 @@ Public Class FindDuplicatesBatch
         MsgBox(vl_error_string)
     End Sub
 
-    Private Sub GradientNavigationButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GradientNavigationButton1.Click
+    Private Sub GNBoverridefilehelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBoverridefilehelp.Click
         dup_checker.showhelp(dup_checker.HelpProvider1, "FindDuplicatesBatchModeOverrideFile.htm")
     End Sub
 End Class

@@ -196,7 +196,7 @@ Public Class SelectColumns
 
             Dim tbselectcolumn As New TextBox
 
-            AddHandler tbselectcolumn.TextChanged, AddressOf TextBox1_TextChanged
+            AddHandler tbselectcolumn.TextChanged, AddressOf tbselectcolumn_TextChanged
             tbselectcolumn.Dock = DockStyle.None
             tbselectcolumn.Anchor = AnchorStyles.Right Or AnchorStyles.Left
             tbselectcolumn.Name = i.ToString & "+" & ds.Columns(i).ColumnName.Trim
@@ -223,7 +223,7 @@ Public Class SelectColumns
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tbselectcolumn_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
         ' Skipped while the screen fills the boxes from saved settings, and while the checkbox
         ' handlers set initload.
         If Not initload Then
@@ -328,7 +328,7 @@ Public Class SelectColumns
     End Sub
 
     Sub CBcolumnchecked(ByVal sender As Object, ByVal e As EventArgs)
-        ' Keeps TextBox1_TextChanged from editing vl_columns while this handler clears the filter
+        ' Keeps tbselectcolumn_TextChanged from editing vl_columns while this handler clears the filter
         ' box itself.
         initload = True
         dupchecer.fill_selected_search_values()

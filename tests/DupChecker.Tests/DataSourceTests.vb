@@ -175,7 +175,7 @@ Public Class DataSourceTests
             Assert.Equal(5, OpenedGrid("ODBC connection for: dupcheck_sqlite").Length)
             ' A Postgres page not filled in yet: an empty list, and the program goes on.
             form.RBpostgres.Checked = True
-            Click(form, "GradientNavigationButton2")
+            Click(form, "GNBpgselecttable")
             tables = Application.OpenForms.OfType(Of SelectTable).Single()
             Assert.Equal(0, tables.DataGridView1.Rows.Count)
             tables.Close()
@@ -193,14 +193,14 @@ Public Class DataSourceTests
             Using New AnswerDialogs("/var/lib/dupcheck/fruit.mdb")
                 Click(form, "GNBselectaccessdatabase")
             End Using
-            Click(form, "GradientNavigationButton16")
+            Click(form, "GNBselectaccesstable")
             Dim tables = Application.OpenForms.OfType(Of SelectTable).Single()
             Dim names = tables.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)).ToList()
             Assert.Contains("Fruit Salad", names)
             tables.DataGridView1.Rows(names.IndexOf("Fruit")).Selected = True
             tables.GNBsavesettings.PerformClick()
             Assert.Equal("Table: [Fruit]", form.LBaccesstablename.Text)
-            Click(form, "GradientNavigationButton15")
+            Click(form, "GNBaccesstest")
             Dim fruit = OpenedGrid("")
             Assert.Equal(20, fruit.Length)
             Assert.StartsWith("Apple|", fruit(0))
