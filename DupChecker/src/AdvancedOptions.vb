@@ -219,7 +219,7 @@ Public Class AdvancedOptions
             combo.Width = 60
             ' The column number and name are packed into Name because the shared handler reads
             ' them back from there to find the column.
-            combo.Name = col.col_number.ToString & ";" & col.col_name.ToString
+            combo.Name = col.col_number.ToString & ";" & col.col_name
             combo.Anchor = AnchorStyles.None
             combo.Dock = DockStyle.None
             combo.AutoSize = True
@@ -282,7 +282,7 @@ Public Class AdvancedOptions
             checkbox.Width = 50
             ' Each tag keeps the Name unique per setting. The handlers only read the parts before
             ' ":" and after ";".
-            checkbox.Name = col.col_number.ToString & ":phone" & ";" & col.col_name.ToString
+            checkbox.Name = col.col_number.ToString & ":phone" & ";" & col.col_name
             checkbox.Anchor = AnchorStyles.None
             checkbox.Dock = DockStyle.None
             checkbox.AutoSize = True
@@ -294,7 +294,7 @@ Public Class AdvancedOptions
 
             Dim checkboxs As New CheckBox
             checkboxs.Width = 50
-            checkboxs.Name = col.col_number.ToString & ":syn" & ";" & col.col_name.ToString
+            checkboxs.Name = col.col_number.ToString & ":syn" & ";" & col.col_name
             checkboxs.Anchor = AnchorStyles.None
             checkboxs.Dock = DockStyle.None
             checkboxs.AutoSize = True
@@ -307,7 +307,7 @@ Public Class AdvancedOptions
 
             Dim checkbox1 As New CheckBox
             checkbox1.Width = 50
-            checkbox1.Name = col.col_number.ToString & ":hpref" & ";" & col.col_name.ToString
+            checkbox1.Name = col.col_number.ToString & ":hpref" & ";" & col.col_name
             checkbox1.Anchor = AnchorStyles.None
             checkbox1.Dock = DockStyle.None
             checkbox1.AutoSize = True
@@ -319,7 +319,7 @@ Public Class AdvancedOptions
 
             Dim checkbox2 As New CheckBox
             checkbox2.Width = 50
-            checkbox2.Name = col.col_number.ToString & ":hpunct" & ";" & col.col_name.ToString
+            checkbox2.Name = col.col_number.ToString & ":hpunct" & ";" & col.col_name
             checkbox2.Anchor = AnchorStyles.None
             checkbox2.Dock = DockStyle.None
             checkbox2.AutoSize = True
@@ -331,7 +331,7 @@ Public Class AdvancedOptions
 
             Dim checkbox3 As New CheckBox
             checkbox3.Width = 50
-            checkbox3.Name = col.col_number.ToString & ":hart" & ";" & col.col_name.ToString
+            checkbox3.Name = col.col_number.ToString & ":hart" & ";" & col.col_name
             checkbox3.Anchor = AnchorStyles.None
             checkbox3.Dock = DockStyle.None
             checkbox3.AutoSize = True
@@ -343,7 +343,7 @@ Public Class AdvancedOptions
 
             Dim checkbox4 As New CheckBox
             checkbox4.Width = 50
-            checkbox4.Name = col.col_number.ToString & ":custom" & ";" & col.col_name.ToString
+            checkbox4.Name = col.col_number.ToString & ":custom" & ";" & col.col_name
             checkbox4.Anchor = AnchorStyles.None
             checkbox4.Dock = DockStyle.None
             checkbox4.AutoSize = True
@@ -355,7 +355,7 @@ Public Class AdvancedOptions
 
             Dim checkbox5 As New CheckBox
             checkbox5.Width = 50
-            checkbox5.Name = col.col_number.ToString & ":blanks" & ";" & col.col_name.ToString
+            checkbox5.Name = col.col_number.ToString & ":blanks" & ";" & col.col_name
             checkbox5.Anchor = AnchorStyles.None
             checkbox5.Dock = DockStyle.None
             checkbox5.AutoSize = True
@@ -367,7 +367,7 @@ Public Class AdvancedOptions
 
             Dim checkbox6 As New CheckBox
             checkbox6.Width = 50
-            checkbox6.Name = col.col_number.ToString & ":dblanks" & ";" & col.col_name.ToString
+            checkbox6.Name = col.col_number.ToString & ":dblanks" & ";" & col.col_name
             checkbox6.Anchor = AnchorStyles.None
             checkbox6.Dock = DockStyle.None
             checkbox6.AutoSize = True
@@ -379,7 +379,7 @@ Public Class AdvancedOptions
 
             Dim checkbox7 As New CheckBox
             checkbox7.Width = 50
-            checkbox7.Name = col.col_number.ToString & ":dig" & ";" & col.col_name.ToString
+            checkbox7.Name = col.col_number.ToString & ":dig" & ";" & col.col_name
             checkbox7.Anchor = AnchorStyles.None
             checkbox7.Dock = DockStyle.None
             checkbox7.AutoSize = True
@@ -391,7 +391,7 @@ Public Class AdvancedOptions
 
             Dim checkbox8 As New CheckBox
             checkbox8.Width = 50
-            checkbox8.Name = col.col_number.ToString & ":ndig" & ";" & col.col_name.ToString
+            checkbox8.Name = col.col_number.ToString & ":ndig" & ";" & col.col_name
             checkbox8.Anchor = AnchorStyles.None
             checkbox8.Dock = DockStyle.None
             checkbox8.AutoSize = True
@@ -402,7 +402,7 @@ Public Class AdvancedOptions
             TLPselect.Controls.Add(checkbox8, 11, rn)
 
             Dim checkbox9 As New CheckBox
-            checkbox9.Name = col.col_number.ToString & ":ignorec" & ";" & col.col_name.ToString
+            checkbox9.Name = col.col_number.ToString & ":ignorec" & ";" & col.col_name
             checkbox9.Anchor = AnchorStyles.None
             checkbox9.Dock = DockStyle.None
             checkbox9.AutoSize = True

@@ -51,23 +51,19 @@ Partial Public Class DupChecker
 
     Private Sub GNBtestxmlconnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestxmlconnection.Click
         test_connection("X")
-        Exit Sub
     End Sub
 
     Private Sub GNBacltest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBacltest.Click
         test_connection("C")
-        Exit Sub
     End Sub
 
     Private Sub GNBtestflatfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestflatfile.Click
         test_connection("F")
-        Exit Sub
     End Sub
 
     Private Sub GNBtestexcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestexcel.Click
         seltevan_excel.return_excel_columns_background(vl_connection.file_name, vl_connection.worksheet, CBexceltitles.Checked, vl_connection.worksheet_columns, ToolStripProgressBar1)
         test_connection("E")
-        Exit Sub
     End Sub
 
     Sub reset_screen()
@@ -88,9 +84,7 @@ Partial Public Class DupChecker
         DGodbc.Visible = False
         DGodbc.SuspendLayout()
 
-        ' The grid's X offset is taken from CNSTattemtsAllowed (20), so changing that constant
-        ' also moves the grid.
-        DGodbc.Location = New Point(CNSTattemtsAllowed, 70)
+        DGodbc.Location = New Point(20, 70)
 
         DGodbc.AllowUserToAddRows = False
         Dim dt_odbc As New DataTable
@@ -121,7 +115,7 @@ Partial Public Class DupChecker
 
         ' dt_odbc is bound to the grid after this call returns, so whatever it holds then is what
         ' the preview shows.
-        data_table_to_seltevan.get_data_backgroundp(vl_connection, Me.ToolStripProgressBar1, dt_odbc, CNSTattemtsAllowed, 2, True)
+        data_table_to_seltevan.get_data_backgroundp(vl_connection, Me.ToolStripProgressBar1, dt_odbc, 20, 2, True)
 
         ToolStripProgressBar1.Value = 0
 
@@ -189,7 +183,6 @@ Partial Public Class DupChecker
 
 
         End If
-        Exit Sub
     End Sub
 
     Private Sub GNBsavesettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
@@ -198,11 +191,6 @@ Partial Public Class DupChecker
     End Sub
 
     Sub save_settings()
-
-        Select Case vl_connection.output_type
-            Case "F"
-            Case Else
-        End Select
 
         ' Once the log holds more than 10 entries, the oldest nine are dropped. With 11 entries, 2
         ' remain.
@@ -229,7 +217,6 @@ Partial Public Class DupChecker
 
         vl_reg.write_registry_valye(CNSTregistryhive, "_columns", writer1.ToString, False)
 
-        Dim serializer2 As New XmlSerializer(GetType(List(Of columns)))
         Dim writer2 As New System.IO.StringWriter()
 
         serializer1.Serialize(writer2, vl_displayed_columns)
@@ -276,7 +263,6 @@ Partial Public Class DupChecker
 
         frm_columns.TopMost = True
         frm_columns.Show()
-        Exit Sub
     End Sub
 
     Private Function show_tables_selector(ByVal tabletype As String) As SelectTable
@@ -477,7 +463,7 @@ Partial Public Class DupChecker
                         If col.match_only = False Then
                             temp_string = String.Format("SEARCH {0}", col.col_name)
                         Else
-                            temp_string = String.Format("MATCH {0} ONLY", col.col_name.ToString.Trim)
+                            temp_string = String.Format("MATCH {0} ONLY", col.col_name.Trim)
                         End If
                     End If
                 End If
@@ -620,7 +606,6 @@ Partial Public Class DupChecker
         If activate_form("FindDuplicates") Then Return
         Dim myNewfrm As FindDuplicates = New FindDuplicates(Me)
         myNewfrm.Show()
-        Exit Sub
     End Sub
 
     Private Sub GBmanualsearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GBmanualsearch.Click
@@ -649,7 +634,6 @@ Partial Public Class DupChecker
         ' Results from an earlier search are cleared before the worker starts.
         global_res.Clear()
         BackgroundWorker1.RunWorkerAsync()
-        Exit Sub
     End Sub
 
 End Class

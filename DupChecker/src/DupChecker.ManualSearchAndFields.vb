@@ -355,7 +355,7 @@ Partial Public Class DupChecker
 
         ' show result grid
         Dim res1 As New DataGridView
-        res1.Location = New Point(CNSTattemtsAllowed, 70)
+        res1.Location = New Point(20, 70)
         res1.AllowUserToAddRows = False
         Dim Source1 As New BindingSource
 
