@@ -216,7 +216,7 @@ Public Class FindDuplicates
         Dim displayoptions As Boolean = CBoptions.Checked
         Dim rowindex As Integer = 1
         Dim sw As StreamWriter = Nothing
-        Dim ex As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
+        Dim excel As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
         Dim wb As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Try
             Dim starttime As Date = Date.Now
@@ -277,9 +277,9 @@ Public Class FindDuplicates
             Dim maxtrigrams As Integer
 
             ' The word lists and their expressions, shared by the workers.
-            util.shared_honorific = CType(New honorific_prefix, honorific_prefix).honorific_prefix_arr
-            util.shared_custom = CType(New custom, custom).custom_arr
-            util.shared_articles = CType(New articles, articles).articles_arr
+            util.shared_honorific = New honorific_prefix().honorific_prefix_arr
+            util.shared_custom = New custom().custom_arr
+            util.shared_articles = New articles().articles_arr
             Dim synon As New synonyms()
             util.nickname = synon.nickname
             util.fullname = synon.fullname
@@ -370,15 +370,15 @@ Public Class FindDuplicates
             If vl_connection.output_to = "F" Then
                 sw = New StreamWriter(vl_connection.output_file_name, False)
             Else
-                ex = New Microsoft.Office.Interop.Excel.ApplicationClass
-                wb = ex.Workbooks.Add("")
+                excel = New Microsoft.Office.Interop.Excel.ApplicationClass
+                wb = excel.Workbooks.Add("")
                 CType(wb.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet).Cells.NumberFormat = "@"
             End If
             If displayoptions Then
-                get_options(sw, ex, rowindex)
-                write_a_line_to_output("Approximation used:" & vl_connection.trackball_field.ToString, sw, ex, rowindex)
-                write_a_line_to_output("Completed in:" & (seconds \ 60).ToString & " min " & (seconds Mod 60).ToString & " sec", sw, ex, rowindex)
-                write_a_line_to_output("", sw, ex, rowindex)
+                get_options(sw, excel, rowindex)
+                write_a_line_to_output("Approximation used:" & vl_connection.trackball_field.ToString, sw, excel, rowindex)
+                write_a_line_to_output("Completed in:" & (seconds \ 60).ToString & " min " & (seconds Mod 60).ToString & " sec", sw, excel, rowindex)
+                write_a_line_to_output("", sw, excel, rowindex)
             End If
 
             ' The header: Group#, Approximation, then the displayed columns or every column.
@@ -396,7 +396,7 @@ Public Class FindDuplicates
                     Output = Output + 1
                 Next
             End If
-            write_a_line_to_output(tstring, sw, ex, rowindex)
+            write_a_line_to_output(tstring, sw, excel, rowindex)
 
             If output_list.Count > 0 Then
                 worker.ReportProgress(output_list.Count, "Generating Display.")
@@ -422,7 +422,7 @@ Public Class FindDuplicates
                     Next
                     cnt = cnt + 1
                     For Each t3 As reporting_rec In t1
-                        If thisresultcount = 0 Then write_a_line_to_output("", sw, ex, rowindex)
+                        If thisresultcount = 0 Then write_a_line_to_output("", sw, excel, rowindex)
                         tstring = add_to_resval("", cnt.ToString)
                         tstring = add_to_resval(tstring, t3.approximation.ToString)
                         If dup_checker.vl_displayed_columns.Count > 0 Then
@@ -439,17 +439,17 @@ Public Class FindDuplicates
                             Next
                         End If
                         thisresultcount = thisresultcount + 1
-                        write_a_line_to_output(tstring, sw, ex, rowindex)
+                        write_a_line_to_output(tstring, sw, excel, rowindex)
                         total_rows_found = total_rows_found + 1
                         ' A trial stops after number_of_unregistered_results rows, with the notice.
                         If DupChecker.PGregistrationid < 1 AndAlso total_rows_found >= DupChecker.number_of_unregistered_results Then
                             write_a_line_to_output("This is an unregistered product, only first " & _
                                                    DupChecker.number_of_unregistered_results.ToString & _
-                                                   "of " & loopsreporting.ToString & " results will be shown. Go to http://www.product-site.example to purchase", sw, ex, rowindex)
+                                                   "of " & loopsreporting.ToString & " results will be shown. Go to http://www.product-site.example to purchase", sw, excel, rowindex)
                             GoTo unregistered
                         End If
                     Next
-                    write_a_line_to_output("", sw, ex, rowindex)
+                    write_a_line_to_output("", sw, excel, rowindex)
 skiprecord:
                     cnt1 = cnt1 + 1
                 Next
@@ -463,7 +463,7 @@ unregistered:
             worker.ReportProgress(0, "Error: " & exc.Message)
         Finally
             If sw IsNot Nothing Then sw.Close()
-            If ex IsNot Nothing Then ex.Quit()
+            If excel IsNot Nothing Then excel.Quit()
         End Try
     End Sub
 
