@@ -369,7 +369,7 @@ Module Module1
 
         Dim rowindex As Integer = 1
         Dim sw As StreamWriter
-        Dim ex As Microsoft.Office.Interop.Excel.ApplicationClass
+        Dim excel As Microsoft.Office.Interop.Excel.ApplicationClass
         Dim wb As Microsoft.Office.Interop.Excel.Workbook
         Dim ws As Microsoft.Office.Interop.Excel.Worksheet
         Try
@@ -386,11 +386,9 @@ Module Module1
             Dim histseconds As Integer
             Dim histminutes As Integer
             ' Counts live workers for the progress line only.
-            Dim thread_num_tot As Integer = vl_connection.batch_number_of_threads()
+            Dim thread_num_tot As Integer = vl_connection.batch_number_of_threads
             Dim still_active As Boolean = False
-            Dim tH1 As Integer = 1
             Dim trigram_rec As New DataTable
-            Dim trigram_thread_num_start As Integer
             Dim thread_num As Integer
             Dim loopsreporting As Integer
 
@@ -424,7 +422,6 @@ Module Module1
                 vl_columns.Remove(tc)
 
             Next
-            Dim f As New fuzzysearch
             Dim cnt As Integer = 0
 
             Dim cnt1 As Integer = 0
@@ -511,9 +508,9 @@ Module Module1
 
 
             'give trigram object for honorific_prefix,custom,articles,synonyms,  and nickname
-            util.shared_honorific = CType(New honorific_prefix, honorific_prefix).honorific_prefix_arr
-            util.shared_custom = CType(New custom, custom).custom_arr
-            util.shared_articles = CType(New articles, articles).articles_arr
+            util.shared_honorific = New honorific_prefix().honorific_prefix_arr
+            util.shared_custom = New custom().custom_arr
+            util.shared_articles = New articles().articles_arr
             Dim synon As New synonyms()
             util.nickname = synon.nickname
             util.fullname = synon.fullname
@@ -540,7 +537,6 @@ Module Module1
                 m3ob.SetEncodeExact(True)
                 Dim deleg As New process_first_pass_delegate(AddressOf process_first_pass)
                 Dim thearesult As IAsyncResult = deleg.BeginInvoke(srcArray, trigArray, i, vl_connection.batch_number_of_threads, vl_columns_output, m3ob, Nothing, Nothing)
-                tH1 = tH1 + trigram_thread_num_start + 1
 
                 Dim hmt As New mythreads
                 hmt.myIasyncresult = thearesult
@@ -551,7 +547,6 @@ Module Module1
 
             still_active = False
             starttime = Date.Now()
-            tH1 = 0
             ' This loop polls every 30 ms until every call reports IsCompleted. The passes must
             ' finish in order, because each one reads what the previous one built.
             While Not (still_active)
@@ -638,7 +633,6 @@ Module Module1
             For i As Integer = 1 To vl_connection.batch_number_of_threads
                 Dim deleg As New process_second_pass_delegate(AddressOf process_second_pass)
                 Dim thearesult As IAsyncResult = deleg.BeginInvoke(trigram_rec, maxtrigrams, trigArray, srcArray, i, vl_connection.batch_number_of_threads, Nothing, Nothing)
-                tH1 = tH1 + trigram_thread_num_start + 1
 
                 Dim hmt As New mythreads
                 hmt.myIasyncresult = thearesult
@@ -649,7 +643,6 @@ Module Module1
 
             still_active = False
             starttime = Date.Now()
-            tH1 = 0
             While Not (still_active)
                 Thread.Sleep(40)
                 still_active = True
@@ -694,7 +687,6 @@ Module Module1
 
                 Dim deleg As New process_chunk_handler(AddressOf process_chunk)
                 Dim thearesult As IAsyncResult = deleg.BeginInvoke(srcArray, vl_columns_output, i, vl_connection.batch_number_of_threads, trigArray, trigram_rec, maxtrigrams, vl_connection.trigram, Nothing, Nothing)
-                tH1 = tH1 + trigram_thread_num_start + 1
 
                 Dim hmt As New mythreads
                 hmt.myIasyncresult = thearesult
@@ -705,7 +697,6 @@ Module Module1
             Next
             still_active = False
             starttime = Date.Now()
-            tH1 = 0
             While Not (still_active)
                 Thread.Sleep(30)
                 still_active = True
@@ -781,17 +772,17 @@ Module Module1
                 sw = New StreamWriter(vl_connection.output_file_name, False)
 
             Else
-                ex = New Microsoft.Office.Interop.Excel.ApplicationClass
-                If ex Is Nothing Then
+                excel = New Microsoft.Office.Interop.Excel.ApplicationClass
+                If excel Is Nothing Then
                     Throw New ArgumentException("Excel is not installed or could not be initialized")
                 End If
-                Dim mypath As String = ex.Path
+                Dim mypath As String = excel.Path
                 logfile.WriteLine("Current path for excel: " & mypath)
                 logfile.WriteLine("Current directory is: " & Environment.CurrentDirectory)
 
-                ex.DefaultFilePath = Environment.CurrentDirectory
+                excel.DefaultFilePath = Environment.CurrentDirectory
 
-                wb = ex.Workbooks.Add("")
+                wb = excel.Workbooks.Add("")
                 ws = CType(wb.ActiveSheet, Microsoft.Office.Interop.Excel.Worksheet)
                 ' Text format keeps values such as leading zeros or long digit strings as typed,
                 ' instead of letting Excel convert them.
@@ -804,10 +795,10 @@ Module Module1
             ' minutes and seconds here still hold the last progress report of the matching pass,
             ' so they read 0 when no report was printed.
             If displayoptions Then
-                get_options(sw, ex, rowindex)
-                write_a_line_to_output("Approximation used:" & vl_connection.trackball_field.ToString, sw, ex, rowindex)
-                write_a_line_to_output("Completed in:" & minutes.ToString & " min " & seconds.ToString & " sec", sw, ex, rowindex)
-                write_a_line_to_output("", sw, ex, rowindex)
+                get_options(sw, excel, rowindex)
+                write_a_line_to_output("Approximation used:" & vl_connection.trackball_field.ToString, sw, excel, rowindex)
+                write_a_line_to_output("Completed in:" & minutes.ToString & " min " & seconds.ToString & " sec", sw, excel, rowindex)
+                write_a_line_to_output("", sw, excel, rowindex)
 
             End If
             ' The header row is Group#, Approximation, then either the displayed columns or every
@@ -839,7 +830,7 @@ Module Module1
                 Next
 
             End If
-            write_a_line_to_output(tstring, sw, ex, rowindex)
+            write_a_line_to_output(tstring, sw, excel, rowindex)
             Dim afound As Boolean = True
             Dim resultnumber As Integer = 0
 
@@ -892,7 +883,7 @@ Module Module1
 
                         ' A blank line opens each group; in Excel it still advances rowindex,
                         ' leaving an empty row.
-                        If thisresultcount = 0 Then write_a_line_to_output("", sw, ex, rowindex)
+                        If thisresultcount = 0 Then write_a_line_to_output("", sw, excel, rowindex)
                         'start of rec
                         tstring = ""
                         'record num
@@ -919,7 +910,7 @@ Module Module1
 
                         End If
                         thisresultcount = thisresultcount + 1
-                        write_a_line_to_output(tstring, sw, ex, rowindex)
+                        write_a_line_to_output(tstring, sw, excel, rowindex)
                         total_rows_found = total_rows_found + 1
                         ' For trial or unverified runs, output stops after
                         ' number_of_unregistered_results rows. With 5, the fifth row is written,
@@ -928,12 +919,12 @@ Module Module1
                             If total_rows_found >= number_of_unregistered_results Then
                                 write_a_line_to_output("This is an unregistered product, only first " & _
                                                        number_of_unregistered_results.ToString & _
-                                                       "of " & loopsreporting.ToString & " results will be shown. Go to http://www.product-site.example to purchase", sw, ex, rowindex)
+                                                       "of " & loopsreporting.ToString & " results will be shown. Go to http://www.product-site.example to purchase", sw, excel, rowindex)
                                 GoTo unregistered
                             End If
                         End If
                     Next
-                    write_a_line_to_output("", sw, ex, rowindex)
+                    write_a_line_to_output("", sw, excel, rowindex)
 skiprecord:
                     cnt1 = cnt1 + 1
 
@@ -984,10 +975,10 @@ unregistered:
                     wb.Close(False)
                     seltevan_excel.releaseObject(wb)
 
-                    ex.Workbooks.Close()
-                    ex.Quit()
+                    excel.Workbooks.Close()
+                    excel.Quit()
 
-                    seltevan_excel.releaseObject(ex)
+                    seltevan_excel.releaseObject(excel)
                     GC.Collect()
                 End If
             Catch
