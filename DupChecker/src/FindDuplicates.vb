@@ -638,19 +638,11 @@ unregistered:
         Dim lresult() As String = Nothing
 
         Dim result_array() As Integer = New Integer(srcArr.GetUpperBound(0)) {}
-        Dim index_array(,) As Integer = New Integer(srcArr.GetUpperBound(0), 1) {}
-        Dim result_array1() As Integer = New Integer(srcArr.GetUpperBound(0)) {}
-        Dim index_array1(,) As Integer = New Integer(srcArr.GetUpperBound(0), 1) {}
-        Dim search_value As String = ""
-        Array.Clear(index_array1, 0, index_array.Length)
-        Array.Clear(result_array1, 0, result_array.Length)
 
         For rowindex = 1 To srcArr.GetUpperBound(0)
             If rowindex = rowtr Then
-                search_value = ""
                 For Each v In (From t In vl_columns_copy Where t.filter_only = False)
                     v.search_value = srcArr(rowindex, v.col_number).Trim
-                    search_value += v.search_value
                 Next
                 If trigArray(rowindex) IsNot Nothing Then
                     If trigMethod Then
@@ -673,9 +665,6 @@ unregistered:
                         End SyncLock
                     End If
                     System.Threading.Interlocked.Increment(records_processed)
-                    If records_processed > srcArr.GetUpperBound(0) Then
-                        records_processed = records_processed
-                    End If
                     rowtr = rowtr + total_threads
                     If cancel_threads = True Then
                         Exit For
