@@ -809,11 +809,10 @@ Module Module1
 
 
                 For Each trev1 In vl_displayed_columns
-                    Dim t11 = trev1
-                    tstring = add_to_resval(tstring, t11.col_name)
+                    tstring = add_to_resval(tstring, trev1.col_name)
                     ' Output starts at 1 and two fixed columns come first, so the first listed
                     ' column lands on position 3.
-                    If vl_columns.Any(Function(x) x.col_number = t11.col_number) Then
+                    If vl_columns.Any(Function(x) x.col_number = trev1.col_number) Then
                         color_columns.Add(Output + 2)
                     End If
                     Output = Output + 1
@@ -835,9 +834,7 @@ Module Module1
             Dim resultnumber As Integer = 0
 
             If Output_list.Count > 0 Then
-                Dim strcount As String = "Generating Display: "
-                Dim intlen As Integer = Output_list.Count
-                Console.WriteLine(strcount & Output_list.Count.ToString)
+                Console.WriteLine("Generating Display: " & Output_list.Count.ToString)
                 loopsreporting = 0
                 ' Total records over all groups, including ones later skipped; only shown in the
                 ' trial notice.
@@ -1017,25 +1014,15 @@ unregistered:
 
         zz = 0
         Dim f As New fuzzysearch
-        Dim finaldisplist As New List(Of trigram_class)
 
         Dim trigram_m3_array As String()
-        Dim thistrigram_arr_mcount = New Integer(srcArr.GetUpperBound(0)) {}
-        Dim thistrigram_arr_mmax = New Integer(srcArr.GetUpperBound(0), 1) {}
         Dim thistrigram_arr_tcount = New Integer(srcArr.GetUpperBound(0)) {}
-        Dim thistrigram_arr_tmax = New Integer(srcArr.GetUpperBound(0), 1) {}
-        Dim searchstring As String = ""
-
-        Array.Clear(thistrigram_arr_tmax, 0, thistrigram_arr_mmax.Length)
-        Array.Clear(thistrigram_arr_mcount, 0, thistrigram_arr_tcount.Length)
 
         For zz = 1 To srcArr.GetUpperBound(0)
             If zz = threadnum Then
 
-                searchstring = ""
                 For Each t1 In From tt1 In vl_columns_copy Where tt1.filter_only = False
                     t1.search_value = srcArr(zz, t1.col_number).Trim
-                    searchstring = searchstring & t1.search_value
 
                 Next
                 ' Rows without a trigram array are not matched.
@@ -1062,9 +1049,6 @@ unregistered:
                         End SyncLock
                     End If
                     System.Threading.Interlocked.Increment(records_processed)
-                    If records_processed > srcArr.GetUpperBound(0) Then
-                        records_processed = records_processed
-                    End If
 
                     threadnum += total_threads
                     ' Cancellation is checked after each row this thread handles.

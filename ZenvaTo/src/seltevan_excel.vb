@@ -299,24 +299,24 @@ Public Class seltevan_excel
                             startdeclared = True
                         End If
 
-                        ' The upper bound of the 1-based array equals the column count, so acode
+                        ' The upper bound of the 1-based array equals the column count, so row_values
                         ' holds exactly one row.
-                        Dim acode(myDataArray.GetUpperBound(1) - 1) As String
+                        Dim row_values(myDataArray.GetUpperBound(1) - 1) As String
 
                         For row = 1 To myDataArray.GetUpperBound(0)
                             ' rangecnt counts sheet rows across blocks. With titles, sheet row 1
                             ' is the header and is not added as data.
                             If rangecnt > 1 Or (rangecnt = 1 And Not hdrhastitles) Then
                                 For col = 1 To myDataArray.GetUpperBound(1)
-                                    acode(col - 1) = myDataArray(row, col)
+                                    row_values(col - 1) = myDataArray(row, col)
                                 Next
-                                For c = 0 To acode.GetUpperBound(0)
-                                    If Not String.IsNullOrEmpty(acode(c)) Then acode(c) = acode(c).Trim()
+                                For c = 0 To row_values.GetUpperBound(0)
+                                    If Not String.IsNullOrEmpty(row_values(c)) Then row_values(c) = row_values(c).Trim()
                                 Next
                                 ' Rows are added only when their width matches the columns already
                                 ' created.
-                                If mytable.Columns.Count = acode.Count Then
-                                    mytable.Rows.Add(acode.ToArray())
+                                If mytable.Columns.Count = row_values.Count Then
+                                    mytable.Rows.Add(row_values.ToArray())
                                 End If
 
                             End If
