@@ -8,11 +8,8 @@ Imports System.ServiceModel
 Partial Public Class DupChecker
     Inherits System.Windows.Forms.Form
 
-#Region "Settings"
-
-#End Region
     ''' <summary>
-    ''' Unlike the Friend fields above, these are Private, so other code in the assembly cannot
+    ''' Unlike the Friend fields in DupChecker.vb, these are Private, so other code in the assembly cannot
     ''' reach these panels and buttons.
     ''' </summary>
     Private WithEvents GPwelcome As System.Windows.Forms.Panel

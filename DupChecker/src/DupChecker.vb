@@ -208,21 +208,4 @@ Partial Public Class DupChecker
     Friend WithEvents LBflatfilestartsat As System.Windows.Forms.Label
 #End Region
 
-#Region "Windows"
-
-#End Region
-
-#Region "Controls events and related code"
-
-#End Region
-
-#Region "Progress Bar Code"
-
-#End Region
-
-#Region "Other Subs and Functions"
-
-#End Region
-
-
 End Class
