@@ -126,7 +126,7 @@ Public Class fuzzysearch
         End If
 
         If vc.use_phonetic Then
-            Dim fword3 As String = ""
+            Dim prefix As String = ""
             If trigram = False Then
                 ' Outside trigram mode, a non-zero prefix length keeps the first |n| cleaned
                 ' characters ahead of the Metaphone code. That way the prefix tests in check_row
@@ -135,15 +135,14 @@ Public Class fuzzysearch
                 If vc.number_of_matching_caracters <> 0 Then
                     If dst.Length > 0 Then
                         ''will substring only the number of characters specified.
-                        fword3 = dst.Substring(0, Math.Min(dst.Length, Math.Abs(vc.number_of_matching_caracters)))
+                        prefix = dst.Substring(0, Math.Min(dst.Length, Math.Abs(vc.number_of_matching_caracters)))
                     End If
                 End If
             End If
-            Dim word = dst
             ' m3 is reused across calls; SetWord replaces its previous word before Encode.
-            m3.SetWord(word)
+            m3.SetWord(dst)
             m3.Encode() ''just encode don't do DM
-            dst = fword3 & m3.GetMetaph()
+            dst = prefix & m3.GetMetaph()
         End If
         If vc.ignore_case Then
             dst = dst.ToUpper
