@@ -159,7 +159,6 @@ Module Module1
                 logfile.WriteLine("Error in ini file display columns.")
                 Exit Try
             End If
-            objread.Close()
             End Using
             ' In VB, comparing a String to Nothing is also true for an empty string, and comparing
             ' an Integer to Nothing is true for 0. So empty or zero batch settings take the
